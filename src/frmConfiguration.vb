@@ -83,6 +83,7 @@ HandleErrors:
     End Sub
 
     Private Sub cmdExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExit.Click
+        VerifyChanges()
         Me.Close()
 
     End Sub

@@ -36,6 +36,8 @@ Partial Class frmTables
         Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.txtDataTable = New System.Windows.Forms.TextBox()
+        Me.cmdViewDictionary = New System.Windows.Forms.Button()
+        Me.cmdDictionary = New System.Windows.Forms.Button()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
         Me.cmdAddField = New System.Windows.Forms.Button()
         Me.Label5 = New System.Windows.Forms.Label()
@@ -135,6 +137,8 @@ Partial Class frmTables
         Me.TabPage1.Controls.Add(Me.lstDataDictionary)
         Me.TabPage1.Controls.Add(Me.Label6)
         Me.TabPage1.Controls.Add(Me.txtDataTable)
+        Me.TabPage1.Controls.Add(Me.cmdViewDictionary)
+        Me.TabPage1.Controls.Add(Me.cmdDictionary)
         Me.TabPage1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
@@ -180,6 +184,24 @@ Partial Class frmTables
         Me.txtDataTable.Size = New System.Drawing.Size(202, 20)
         Me.txtDataTable.TabIndex = 131
         Me.txtDataTable.Text = "txtDataTable"
+        '
+        'cmdViewDictionary
+        '
+        Me.cmdViewDictionary.Location = New System.Drawing.Point(390, 16)
+        Me.cmdViewDictionary.Name = "cmdViewDictionary"
+        Me.cmdViewDictionary.Size = New System.Drawing.Size(149, 26)
+        Me.cmdViewDictionary.TabIndex = 134
+        Me.cmdViewDictionary.Text = "View Dictionary"
+        Me.cmdViewDictionary.UseVisualStyleBackColor = True
+        '
+        'cmdDictionary
+        '
+        Me.cmdDictionary.Location = New System.Drawing.Point(554, 16)
+        Me.cmdDictionary.Name = "cmdDictionary"
+        Me.cmdDictionary.Size = New System.Drawing.Size(198, 26)
+        Me.cmdDictionary.TabIndex = 135
+        Me.cmdDictionary.Text = "Create Data Dictionary"
+        Me.cmdDictionary.UseVisualStyleBackColor = True
         '
         'TabPage2
         '
@@ -416,6 +438,8 @@ Partial Class frmTables
     End Sub
     Friend WithEvents cmdExit As System.Windows.Forms.Button
     Friend WithEvents cmdCreate As System.Windows.Forms.Button
+    Friend WithEvents cmdViewDictionary As System.Windows.Forms.Button
+    Friend WithEvents cmdDictionary As System.Windows.Forms.Button
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents frmTooltips As System.Windows.Forms.ToolTip
     Friend WithEvents TablesListView As System.Windows.Forms.ListView

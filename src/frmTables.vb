@@ -285,7 +285,7 @@ ErrorRoutine:
 
 #End Region
 
-    Private Sub cmdDictionary_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdDictionary_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDictionary.Click
 
         CreateDataDictionary()
 
@@ -401,7 +401,7 @@ ErrorRoutine:
     End Sub
 #End Region
 
-    Private Sub cmdViewDictionary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdViewDictionary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdViewDictionary.Click
 
         ' Show the data dictionary for the selected table name
         ' Declare local variables

@@ -1989,8 +1989,8 @@ ErrorHandler:
         msg.Body = sBody
         If Not sAttachment = "" Then msg.Attachments.Add(objAttachment)
 
-        'Set the email server to the Gmail Server
-        Dim smtp As New Net.Mail.SmtpClient("smtp.gmail.com")
+        'Set the email server to the Gmail Server (the SMTPHost setting)
+        Dim smtp As New Net.Mail.SmtpClient(My.Settings.SMTPHost)
         ' Port 587 with EnableSsl makes SmtpClient upgrade the session with STARTTLS. This class
         ' has no implicit-TLS mode, so port 465 would not work with it.
         smtp.Port = 587
