@@ -5,12 +5,13 @@ Imports NorreLio.My
 
 Public Class TestRunner
 
-    ''' <summary>Answers for the next message boxes, in order; OK when none is queued.</summary>
+    ''' <summary>Answers for the next questions, in order; No when none is queued. OK boxes get OK.</summary>
     Public Shared Answers As New Queue(Of DialogResult)
     ''' <summary>Text of every message box shown since the last Reset.</summary>
     Public Shared Messages As New List(Of String)
 
-    Public Const Server As String = "127.0.0.1,14330"
+    ''' <summary>The SQL Server stand-in that tests/run starts.</summary>
+    Public Shared ReadOnly Server As String = "127.0.0.1," & Environment.GetEnvironmentVariable("NORRELIO_SQL_PORT")
     Public Const UserName As String = "norrelio"
     Public Const Password As String = "reunion"
 
@@ -44,7 +45,11 @@ Public Class TestRunner
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If frm.GetType().Name = "MessageBoxForm" AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
                 Messages.Add(frm.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm))
-                frm.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+                If frm.GetType().GetField("msgbox_buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm) = MessageBoxButtons.OK Then
+                    frm.DialogResult = DialogResult.OK
+                Else
+                    frm.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.No)
+                End If
             End If
         Next
     End Sub
@@ -72,6 +77,16 @@ Public Class TestRunner
             Application.DoEvents()
         Next
     End Sub
+
+    ''' <summary>The first column of the first row of a query on the program's connection.</summary>
+    Public Shared Function Scalar(ByVal sQuery As String, ParamArray aValues() As Object) As Object
+        If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
+        Dim cmdQuery As New SqlClient.SqlCommand(sQuery, gconDatabaseCNX)
+        For i As Integer = 0 To aValues.Length - 1
+            cmdQuery.Parameters.AddWithValue("@p" & i, aValues(i))
+        Next
+        Return cmdQuery.ExecuteScalar()
+    End Function
 
     Public Shared Sub Check(ByVal bCondition As Boolean, ByVal sWhat As String)
         If Not bCondition Then Throw New Exception("check failed: " & sWhat & "   messages: " & String.Join(" | ", Messages))
