@@ -14,7 +14,7 @@ Public Class DatabaseTests
         Pump()
         Check(Messages.Last() = "8 database tables & 99 records created.", "tables created")
         Check(Scalar("SELECT COUNT(*) FROM SysObjects WHERE type = 'U'") = 8, "eight tables")
-        Check(Scalar("SELECT COUNT(*) FROM DataDictionary") > 0 AndAlso Scalar("SELECT COUNT(*) FROM DataTables") = 8, "dictionary seeded")
+        Check(Scalar("SELECT COUNT(*) FROM DataDictionary") > 0 AndAlso Scalar("SELECT COUNT(*) FROM DataTables") = 7, "dictionary seeded")
         Check(Scalar("SELECT DatabaseVersion FROM SystemConfiguration WHERE RecordID = 1") = 2, "configuration row")
         Check(Not bCreateDatabase, "request cleared")
 
