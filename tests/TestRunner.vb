@@ -7,6 +7,8 @@ Public Class TestRunner
 
     ''' <summary>Answers for the next questions, in order; No when none is queued. OK boxes get OK.</summary>
     Public Shared Answers As New Queue(Of DialogResult)
+    ''' <summary>Paths to choose in the next file or folder dialogs, in order; Cancel when none is queued.</summary>
+    Public Shared FileAnswers As New Queue(Of String)
     ''' <summary>Text of every message box shown since the last Reset.</summary>
     Public Shared Messages As New List(Of String)
 
@@ -50,8 +52,25 @@ Public Class TestRunner
                 Else
                     frm.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.No)
                 End If
+            ElseIf frm.GetType().Name = "DialogForm" AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
+                AnswerFileDialog(frm)
             End If
         Next
+    End Sub
+
+    ''' <summary>Chooses the next queued path in Mono's file or folder dialog, as a user would.</summary>
+    Private Shared Sub AnswerFileDialog(ByVal frm As Form)
+        Dim bfPrivate As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+        Dim dlgCommon As Object = frm.GetType().GetField("owner", bfPrivate).GetValue(frm)
+        If FileAnswers.Count = 0 Then
+            frm.DialogResult = DialogResult.Cancel
+        ElseIf TypeOf dlgCommon Is FolderBrowserDialog Then
+            CType(dlgCommon, FolderBrowserDialog).SelectedPath = FileAnswers.Dequeue()
+            frm.DialogResult = DialogResult.OK
+        Else
+            CType(GetType(FileDialog).GetField("fileNameComboBox", bfPrivate).GetValue(dlgCommon), ComboBox).Text = FileAnswers.Dequeue()
+            CType(GetType(FileDialog).GetField("openSaveButton", bfPrivate).GetValue(dlgCommon), Button).PerformClick()
+        End If
     End Sub
 
     ''' <summary>Closes every form and connection and clears what a test leaves behind.</summary>
@@ -64,6 +83,7 @@ Public Class TestRunner
             cnx.Close()
         Next
         Answers.Clear()
+        FileAnswers.Clear()
         Messages.Clear()
         iMenuOptions = 0
         bCreateDatabase = False
