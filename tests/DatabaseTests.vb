@@ -26,8 +26,14 @@ Public Class DatabaseTests
     Public Shared Sub GoodLoginStampsConfigurationAndSavesSettings()
         Dim sDatabase As String = NewDatabase("Login")
         Reset()
+        SaveSetting("NorreLio", "Startup", "MultipleDatabases", "True")
+        SaveSetting("NorreLio", "Startup", "DatabaseNamesString", "Alumni;")
+        MyProject.Forms.frmMDI.Show()
+        Pump()
+        Check(MyProject.Forms.frmLogin.cboDatabase.Items.Contains("Alumni"), "database names offered")
         StartAndLogin(sDatabase)
         Check(Messages.Count = 0 AndAlso Not MyProject.Forms.frmLogin.Visible, "logged in")
+        Check(GetSetting("NorreLio", "Startup", "DatabaseNamesString") = "Alumni;" & sDatabase & ";", "new database name kept")
         Check(Scalar("SELECT LastUser FROM SystemConfiguration WHERE RecordID = 1") = UserName, "LastUser stamped")
         Check(CDate(Scalar("SELECT LastUse FROM SystemConfiguration WHERE RecordID = 1")) = DateTime.Today, "LastUse stamped")
         Check(Scalar("SELECT ProgramVersion FROM SystemConfiguration WHERE RecordID = 1") = System.Windows.Forms.Application.ProductVersion, "ProgramVersion stamped")
@@ -39,6 +45,16 @@ Public Class DatabaseTests
         StartAndLogin("Reunion", "not the password")
         Check(Messages.Count = 1 AndAlso Messages(0).StartsWith("Unable to connect to database"), "connection message")
         Check(MyProject.Forms.frmLogin.Visible AndAlso bFailedLogin, "login stays open")
+    End Sub
+
+    Public Shared Sub SavedWrongProductKeyIsRefusedAtLogin()
+        Dim sDatabase As String = NewDatabase("Key")
+        Reset()
+        SaveSetting("NorreLio", "Startup", "ProductKey", "ABCD-EFGH-IJKL-MNOP")
+        StartAndLogin(sDatabase)
+        SaveSetting("NorreLio", "Startup", "ProductKey", "")
+        Check(Messages.SequenceEqual({"Invalid Product Key Entered"}) AndAlso iMenuOptions = 0, "key refused")
+        Check(Not MyProject.Forms.frmMDI.GenerateReunionAttendeeReportsToolStripMenuItem.Enabled, "menu stays unlicensed")
     End Sub
 
     Public Shared Sub VersionOneDatabaseIsUpgradedAtLogin()
