@@ -547,7 +547,7 @@ ErrorHandler:
         ' bFormLoad stops these handlers from acting while the form is still loading.
         If bFormLoad = False Then
             cmbReunions.Text = ""
-            ' Options 6 to 9 disable the reunion list and reset iReunionID to 0, which keeps
+            ' Options 6 to 9 and 12 disable the reunion list and reset iReunionID to 0, which keeps
             ' columns 15 and 16 out of their exports.
             cmbReunions.Enabled = False
             iReunionID = 0
@@ -571,7 +571,7 @@ ErrorHandler:
         End If
     End Sub
 
-    Private Sub RadioButton9_Click(sender As Object, e As EventArgs) Handles RadioButton9.Click
+    Private Sub RadioButton9_Click(sender As Object, e As EventArgs) Handles RadioButton9.Click, RadioButton12.Click
         If bFormLoad = False Then
             cmbReunions.Text = ""
             cmbReunions.Enabled = False
