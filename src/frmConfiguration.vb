@@ -20,7 +20,8 @@ Public Class frmConfiguration
     Private sUseSMTP As String = ""
 
     Private bRecordSaved As Boolean = False
-    Private bFormLoad As Boolean = False
+    ' Starts set, so the designer's initial Checked on chkMultipleGroups does not write the setting.
+    Private bFormLoad As Boolean = True
 
     Private Sub frmConfiguration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Cursor.Current = Cursors.WaitCursor
