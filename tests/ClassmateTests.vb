@@ -46,7 +46,10 @@ Public Class ClassmateTests
         NewDatabase("ClassEdit")
         AddSeniors()
         With OpenClassmates()
+            ClickItem(.SeniorsListView, "Bob Baker")
+            .txtCity.Text = "Nowhere"
             ClickItem(.SeniorsListView, "Ann Zeller")
+            Check(Messages.Contains("Do you wish to save your changes?") AndAlso Scalar("SELECT City FROM Seniors WHERE IDNumber = 2") = "Springfield", "switching asks; No discards")
             Check(.lblIDNumber.Text = "1" AndAlso .lblFullName.Text = "Ann Zeller" AndAlso .txtCurrentName.Text = "Ann Adams" AndAlso .txtCity.Text = "Springfield", "classmate shown")
             Check(.chkDoNotContact.Checked AndAlso .lblWarning.Text = "Do Not Contact" AndAlso .cmdDelete.Enabled, "flags shown")
             .txtCity.Text = "Shelbyville"
