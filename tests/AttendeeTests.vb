@@ -3,7 +3,6 @@
 Imports System.Reflection
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
-Imports NorreLio.Tests.ReunionTests
 
 Public Class AttendeeTests
 

@@ -1,18 +1,8 @@
 ' Job 7: Manage Classmate Data (frmContactManagement).
-Imports System.Reflection
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 
 Public Class ClassmateTests
-
-    ''' <summary>Clicks the list row with this text as a user does: pointer on the row, row selected, Click.</summary>
-    Friend Shared Sub ClickItem(ByVal lv As ListView, ByVal sText As String)
-        Dim lvItem As ListViewItem = lv.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = sText)
-        lvItem.Selected = True
-        Cursor.Position = lv.PointToScreen(New System.Drawing.Point(lvItem.Bounds.Left + 5, lvItem.Bounds.Top + lvItem.Bounds.Height \ 2))
-        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lv, {EventArgs.Empty})
-        Pump()
-    End Sub
 
     Private Shared Function OpenClassmates() As frmContactManagement
         MyProject.Forms.frmMDI.ManageClassmateDataToolStripMenuItem.PerformClick()
@@ -46,9 +36,9 @@ Public Class ClassmateTests
         NewDatabase("ClassEdit")
         AddSeniors()
         With OpenClassmates()
-            ClickItem(.SeniorsListView, "Bob Baker")
+            ClickRow(.SeniorsListView, "Bob Baker")
             .txtCity.Text = "Nowhere"
-            ClickItem(.SeniorsListView, "Ann Zeller")
+            ClickRow(.SeniorsListView, "Ann Zeller")
             Check(Messages.Contains("Do you wish to save your changes?") AndAlso Scalar("SELECT City FROM Seniors WHERE IDNumber = 2") = "Springfield", "switching asks; No discards")
             Check(.lblIDNumber.Text = "1" AndAlso .lblFullName.Text = "Ann Zeller" AndAlso .txtCurrentName.Text = "Ann Adams" AndAlso .txtCity.Text = "Springfield", "classmate shown")
             Check(.chkDoNotContact.Checked AndAlso .lblWarning.Text = "Do Not Contact" AndAlso .cmdDelete.Enabled, "flags shown")
@@ -98,7 +88,7 @@ Public Class ClassmateTests
             Scalar("INSERT INTO ReunionActivityAttendees (IDNumber, ReunionID, ReunionActivityID) VALUES (@p0, 1, 1)", iID)
         Next
         With OpenClassmates()
-            ClickItem(.SeniorsListView, "Ann Zeller")
+            ClickRow(.SeniorsListView, "Ann Zeller")
             .cmdDelete.PerformClick()
             Pump()
             Check(Messages.Contains("Are you sure you want to delete the record for Ann Zeller?"), "asked")

@@ -1,6 +1,5 @@
 ' Job 13: Email Campaign Manager (frmEmail), sending through Outlook (the outbox stand-in) or SMTP.
 Imports System.IO
-Imports System.Reflection
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 
@@ -199,10 +198,7 @@ Public Class EmailTests
             .cmdShowCurrent.PerformClick()
             Check(.SeniorsListView.Columns(0).Text = "Current Name" AndAlso .SeniorsListView.Items(4).Text = "Ann Young" AndAlso .cmdShowCurrent.Text = "Show Names in School", "current names")
             MyProject.Forms.frmMDI.Location = New Drawing.Point(0, 0)     ' the list on screen, for the click
-            Dim itmAnn As ListViewItem = .SeniorsListView.Items(4)
-            itmAnn.Selected = True
-            Cursor.Position = .SeniorsListView.PointToScreen(New Drawing.Point(itmAnn.Bounds.Left + 5, itmAnn.Bounds.Top + 3))
-            GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(.SeniorsListView, {EventArgs.Empty})
+            ClickRow(.SeniorsListView, "Ann Young")
             Check(.lblSalutation.Text = "Dear Ann," AndAlso .lblCurrentLastName.Text = "Young" AndAlso .cmdSend.Enabled AndAlso Not .cmdNext.Enabled AndAlso Not .cmdSendAll.Enabled, "picked one to send alone")
         End With
     End Sub

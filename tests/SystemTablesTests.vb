@@ -20,7 +20,7 @@ Public Class SystemTablesTests
     Public Shared Sub ListsTablesAndShowsTheirDictionary()
         With OpenTables()
             Check(.TablesListView.Items.Count = 8 AndAlso .TablesListView.Items(0).Text = "DataDictionary" AndAlso Not .cmdCreate.Visible, "user tables listed")
-            ClassmateTests.ClickItem(.TablesListView, "Reunions")
+            ClickRow(.TablesListView, "Reunions")
             Check(.txtDataTable.Text = "Reunions" AndAlso .txtTableToEdit.Text = "Reunions", "table chosen")
             Check(Dictionary().StartsWith("ReunionID:int,") AndAlso Dictionary().Contains("Description:varchar"), "its dictionary")
             .txtDataTable.Text = "Seniors"

@@ -108,6 +108,15 @@ Public Class TestRunner
         Return cmdQuery.ExecuteScalar()
     End Function
 
+    ''' <summary>Clicks the list row whose text is sText as a user does: pointer on the row, row selected, Click.</summary>
+    Public Shared Sub ClickRow(ByVal lv As ListView, ByVal sText As String)
+        Dim item As ListViewItem = lv.Items.Cast(Of ListViewItem).First(Function(i) i.Text.Trim() = sText)
+        item.Selected = True
+        Cursor.Position = lv.PointToScreen(New System.Drawing.Point(item.Bounds.X + 3, item.Bounds.Y + 3))
+        GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(lv, {EventArgs.Empty})
+        Pump()
+    End Sub
+
     Public Shared Sub Check(ByVal bCondition As Boolean, ByVal sWhat As String)
         If Not bCondition Then Throw New Exception("check failed: " & sWhat & "   messages: " & String.Join(" | ", Messages))
     End Sub
