@@ -29,7 +29,7 @@ Module Program
         End If
 
         Dim opts As New Dictionary(Of String, String)(StringComparer.Ordinal) From {
-            {"--port", "587"}, {"--certpassword", ""}, {"--cert", Nothing}, {"--key", Nothing},
+            {"--port", "587"}, {"--certpassword", ""}, {"--cert", Nothing},
             {"--user", Nothing}, {"--password", Nothing}, {"--mail", Nothing}}
         Dim i = 0
         While i < args.Length
@@ -43,15 +43,8 @@ Module Program
         Dim port As Integer
         If Not Integer.TryParse(opts("--port"), port) OrElse port < 1 OrElse port > 65535 Then Return Usage("bad --port")
 
-        ' A .pfx/.p12 file (with --certpassword), or a PEM certificate with its PEM key (--key).
-        Dim certFile = opts("--cert")
-        Dim cert As X509Certificate2
-        Dim ext = Path.GetExtension(certFile).ToLowerInvariant()
-        If ext = ".pfx" OrElse ext = ".p12" Then
-            cert = X509CertificateLoader.LoadPkcs12FromFile(certFile, opts("--certpassword"))
-        Else
-            cert = X509Certificate2.CreateFromPemFile(certFile, opts("--key"))
-        End If
+        ' The .pfx that make-cert.sh writes, with its --certpassword.
+        Dim cert = X509CertificateLoader.LoadPkcs12FromFile(opts("--cert"), opts("--certpassword"))
         If Not cert.HasPrivateKey Then Return Usage("the certificate has no private key")
 
         Dim mailDir = Path.GetFullPath(opts("--mail"))
@@ -78,7 +71,7 @@ Module Program
 
     Private Function Usage(problem As String) As Integer
         Console.Error.WriteLine("SmtpStandIn: " & problem)
-        Console.Error.WriteLine("usage: SmtpStandIn --cert FILE.pfx [--certpassword PW] | --cert FILE.crt --key FILE.key")
+        Console.Error.WriteLine("usage: SmtpStandIn --cert FILE.pfx [--certpassword PW]")
         Console.Error.WriteLine("                   --user ADDRESS --password PW --mail DIR [--port 587]")
         Return 2
     End Function
