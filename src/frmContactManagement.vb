@@ -819,6 +819,7 @@ ErrTrap:
             sQueryString = sQueryString & "Where IDNumber = " & iIDNumber
             Call ProcessSQLString(sQueryString)
             Call ClearForm()
+            Call LoadListView()
         End If
 
         Exit Sub

@@ -92,7 +92,7 @@ Public Class frmManageReunions
         dTempAmountPaid = CDbl(0 & txtAmountPaid.Text)
 
         'Get Balance Due
-        dTempBalanceDue = CDbl(0 & lblBalanceDue.Text)
+        dTempBalanceDue = Val(lblBalanceDue.Text)
 
         'Get Payment Method
         sTempPaymentMethod = Trim("" & txtPaymentMethod.Text)
@@ -604,7 +604,7 @@ SecondTime:
                         'Get Amount Paid
                         dAmountPaid = CDbl(0 & MyReader.Item("AmountPaid"))
                         'Get Balance Due
-                        dBalanceDue = CDbl(0 & MyReader.Item("BalanceDue"))
+                        dBalanceDue = Val("" & MyReader.Item("BalanceDue"))
                         'Get Payment Method
                         sPaymentMethod = Trim("" & MyReader.Item("PaymentMethod"))
                         'Get Notes
@@ -910,7 +910,7 @@ ErrorHandler:
         dTempAmountPaid = CDbl(0 & txtAmountPaid.Text)
 
         'Get Balance Due
-        dTempBalanceDue = CDbl(0 & lblBalanceDue.Text)
+        dTempBalanceDue = Val(lblBalanceDue.Text)
 
         'Get Payment Method
         sTempPaymentMethod = Trim("" & txtPaymentMethod.Text)

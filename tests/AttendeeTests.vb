@@ -36,9 +36,9 @@ Public Class AttendeeTests
             ClickRow(.SeniorsListView, "Ann Ames")
             Check(.lblFullName.Text = "Ann Ames", "classmate shown")
             .txtAttendees.Text = "Ann and Al"
-            .txtAmountPaid.Text = "100"
+            .txtAmountPaid.Text = "200"
             TypeAndLeave(.txtNumberAttending, "2")
-            Check(.txtAmountDue.Text = "151" AndAlso .lblBalanceDue.Text = "51", "amount and balance shown")
+            Check(.txtAmountDue.Text = "151" AndAlso .lblBalanceDue.Text = "-49", "amount and overpaid balance shown")
             .txtPaymentMethod.Text = "Check"
             .cmdSave.PerformClick()
             Check(Scalar("SELECT Attendees + '|' + PaymentMethod FROM ReunionAttendees WHERE IDNumber = 1 AND ReunionID = 1") = "Ann and Al|Check", "reunion attendance saved")
@@ -47,10 +47,12 @@ Public Class AttendeeTests
             ClickRow(.ReunionsListView, "Class of 1980 - 50th")
             .cmdCalculate.PerformClick()
             Check(.lblProcessing.Text = "Done!", "calculated")
+            ClickRow(.SeniorsListView, "Ann Ames")
+            Check(.lblBalanceDue.Text = "-49", "overpaid classmate opens")
         End With
         Check(Scalar("SELECT AmountDue FROM ReunionActivityAttendees") = 60D, "activity amount due")
         Check(Scalar("SELECT AmountDue FROM ReunionAttendees") = 91D AndAlso Scalar("SELECT ActivitiesAmtDue FROM ReunionAttendees") = 60D, "reunion amounts due")
-        Check(Scalar("SELECT BalanceDue FROM ReunionAttendees") = 51D, "balance")
+        Check(Scalar("SELECT BalanceDue FROM ReunionAttendees") = -49D, "balance")
         Check(Messages.SequenceEqual({"Your changes have been saved.", "Your changes have been saved."}), "no errors")
     End Sub
 

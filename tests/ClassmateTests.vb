@@ -96,7 +96,7 @@ Public Class ClassmateTests
             Answers.Enqueue(DialogResult.Yes)
             .cmdDelete.PerformClick()
             Pump()
-            Check(Scalar("SELECT COUNT(*) FROM Seniors WHERE IDNumber = 1") = 0 AndAlso .lblIDNumber.Text = "", "deleted")
+            Check(Scalar("SELECT COUNT(*) FROM Seniors WHERE IDNumber = 1") = 0 AndAlso .lblIDNumber.Text = "" AndAlso Names() = "Bob Baker#00002", "deleted and gone from the list")
             Check(Scalar("SELECT COUNT(*) FROM ReunionAttendees") = 1 AndAlso Scalar("SELECT COUNT(*) FROM ReunionActivityAttendees") = 1, "its attendee rows only")
             Check(Scalar("SELECT COUNT(*) FROM ReunionAttendees WHERE IDNumber = 2") = 1, "others kept")
         End With
