@@ -152,6 +152,8 @@ Module modNorreLioApplication
                         ' into this one, and Tables(0) would no longer be only the table just
                         ' read.
                         gSelectDataSet2.Tables.Clear()
+                        ' The column schema gives each column its MaxLength and AllowDBNull.
+                        SelectDataAdapter.MissingSchemaAction = MissingSchemaAction.AddWithKey
                         SelectDataAdapter.Fill(gSelectDataSet2)
 
                         ' Loop through the Columns collection populated above and write
@@ -651,15 +653,18 @@ Err_Section:
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        gconDatabaseCNX.ConnectionString = "Server=" & gsServerName & ";Database=" & gsDatabaseName & ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        ' The builder quotes each value, so a ; or = in a name or password stays part of it.
+        Dim csbLogin As New SqlConnectionStringBuilder With {.DataSource = gsServerName, .InitialCatalog = gsDatabaseName, .UserID = gsUserName, .Password = gsPassword}
+        gconDatabaseCNX.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX2.ConnectionString = "Server=" & gsServerName & ";Database=" & gsDatabaseName & ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX2.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX3.ConnectionString = "Server=" & gsServerName & ";Database=" & gsDatabaseName & ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX3.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX4.ConnectionString = "Server=" & gsServerName & ";Database=" & gsDatabaseName & ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX4.ConnectionString = csbLogin.ConnectionString
 
-        gconMasterDatabase.ConnectionString = "Server=" & gsServerName & ";Database=Master;User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        csbLogin.InitialCatalog = "Master"
+        gconMasterDatabase.ConnectionString = csbLogin.ConnectionString
 
         Try
 
@@ -704,8 +709,8 @@ Exit Sub
 
 Err_Section:
         Cursor.Current = System.Windows.Forms.Cursors.Default
-        ' Errors raised here are routed back through ShowMessage itself.
-        ShowMessage("modNorreLioApplication-Sub ShowMessage:  " & Err.Number & " " & Err.Description, True)
+        ' Errors raised here are shown without the clipboard, which may be what failed.
+        MessageBox.Show("modNorreLioApplication-Sub ShowMessage:  " & Err.Number & " " & Err.Description, "NorreLio Management Application", MessageBoxButtons.OK)
 
     End Sub
 
@@ -1405,12 +1410,16 @@ Err_Section:
 
         SmtpMail.Send(Msg)
         bEmailSent = True
+        ' Disposing the message closes the attached file.
+        Msg.Dispose()
+        SmtpMail.Dispose()
 
         Cursor.Current = System.Windows.Forms.Cursors.Default
 
         Exit Sub
 
 Err_Section:
+        If Not Msg Is Nothing Then Msg.Dispose()
         ShowMessage("modNorreLioApplication-Sub SendSMTPGMail:  " & Err.Number & " " & Err.Description, True)
 
     End Sub
@@ -1432,8 +1441,8 @@ Err_Section:
         iMonthDatePart = DatePart("m", Date.Now)
         iDayDatePart = DatePart("d", Date.Now)
         iYearDatePart = DatePart("yyyy", Date.Now)
-        ' The month and day have no leading zeros and are followed by the four-digit year.
-        sTodayDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
+        ' Year, month and day as yyyymmdd, which SQL Server reads the same whatever its date format.
+        sTodayDate = iYearDatePart & Format(iMonthDatePart, "00") & Format(iDayDatePart, "00")
         Dim sVersion As String = ""
         sVersion = Windows.Forms.Application.ProductVersion
 

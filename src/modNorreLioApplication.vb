@@ -175,8 +175,8 @@ ErrorHandler:
 
     ''' <summary>
     ''' Rebuilds DataDictionary and DataTables from the user tables that actually exist in the
-    ''' database. It replaces the rows CreateRecords wrote by hand. Each row here comes from a
-    ''' one-row select, not from the server's column definitions.
+    ''' database. It replaces the rows CreateRecords wrote by hand. Each row here comes from the
+    ''' column schema of a one-row select.
     ''' </summary>
     Public Sub CreateDataDictionary()
 
@@ -262,6 +262,8 @@ ErrorHandler:
                             ' Reset clears whatever an earlier use of this shared DataSet left
                             ' behind, so Tables(0) is always the table just selected.
                             gSelectDataSet2.Reset()
+                            ' The column schema gives each column its MaxLength and AllowDBNull.
+                            NewAdapter2.MissingSchemaAction = MissingSchemaAction.AddWithKey
                             NewAdapter2.Fill(gSelectDataSet2)
 
                             For Each iCol In gSelectDataSet2.Tables(0).Columns
@@ -353,6 +355,7 @@ ErrorHandler:
 
 ErrorHandler:
 
+        If Not TableReader Is Nothing Then TableReader.Close()
         ModNorreLioApplication.ShowMessage("modNorreLio Application-Sub - CreateDataDictionary:  " & _
                                               Err.Number & " " & _
                                               Err.Description, True)
@@ -498,7 +501,7 @@ ErrorHandler:
         InsertIntoTable(sQueryString)
 
         sQueryString = "INSERT INTO DataDictionary (TableName, FieldName, FieldType, FieldLength, PrimaryKey, Required, Notes) "
-        sQueryString = sQueryString & "Values ( 'ReunionAttendees',  'IDNumber',  'int',  '4',  'Yes',  'Yes',  '') "
+        sQueryString = sQueryString & "Values ( 'ReunionAttendees',  'Attendees',  'varchar',  '150',  '',  'No',  '') "
         InsertIntoTable(sQueryString)
 
         sQueryString = "INSERT INTO DataDictionary (TableName, FieldName, FieldType, FieldLength, PrimaryKey, Required, Notes) "
@@ -756,12 +759,9 @@ UpgradePoint1:
 
             'All of these are for version 1.9.0.0
 
-            sQueryString = "INSERT INTO DataDictionary (TableName, FieldName, FieldType, FieldLength, PrimaryKey, Required, Notes) "
-            sQueryString = sQueryString & "Values ( 'ReunionAttendees',  'ActivitiesAmtDue',  'money',  '',  '',  'No',  '') "
-            InsertIntoTable(sQueryString)
             ' Adding a NOT NULL column to a table that already has rows needs the default: SQL
             ' Server fills existing rows with 0. The empty length argument produces "[money]  NOT
-            ' NULL Default 0". AddAField also writes its own DataDictionary row for the column.
+            ' NULL Default 0". AddAField writes the column's DataDictionary row.
             AddAField("ReunionAttendees", "ActivitiesAmtDue", "money", "", "NOT NULL Default 0")
 
         End If
@@ -911,31 +911,20 @@ UpgradePoint1:
 
         Cursor.Current = Cursors.WaitCursor
 
-        'Set Connection to the SQL Server Database
-        gconDatabaseCNX.ConnectionString = "Server=" _
-           & gsServerName & ";Database=" _
-           & gsDatabaseName & _
-           ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        'Set Connection to the SQL Server Database (the builder quotes each value)
+        Dim csbLogin As New SqlClient.SqlConnectionStringBuilder With {.DataSource = gsServerName, _
+           .InitialCatalog = gsDatabaseName, .UserID = gsUserName, .Password = gsPassword}
+        gconDatabaseCNX.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX2.ConnectionString = "Server=" _
-           & gsServerName & ";Database=" _
-           & gsDatabaseName & _
-           ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX2.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX3.ConnectionString = "Server=" _
-           & gsServerName & ";Database=" _
-           & gsDatabaseName & _
-           ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX3.ConnectionString = csbLogin.ConnectionString
 
-        gconDatabaseCNX4.ConnectionString = "Server=" _
-           & gsServerName & ";Database=" _
-           & gsDatabaseName & _
-           ";User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        gconDatabaseCNX4.ConnectionString = csbLogin.ConnectionString
 
         ' The master connection only gets its string here; it is not opened.
-        gconMasterDatabase.ConnectionString = "Server=" _
-           & gsServerName & ";Database=Master;" & _
-           "User Id=" & gsUserName & ";Password=" & gsPassword & ";"
+        csbLogin.InitialCatalog = "Master"
+        gconMasterDatabase.ConnectionString = csbLogin.ConnectionString
 
         ' Only the main connection is opened here. The others are opened when needed by the subs
         ' that find them Closed.
@@ -988,10 +977,10 @@ UpgradePoint1:
 ErrorHandler:
 
         Cursor.Current = Cursors.Default
-        ' The handler calls ShowMessage again with a message that is never empty.
-        ShowMessage("modNorreLio Application-Sub ShowMessage:  " & _
+        ' The handler shows its own message without the clipboard, which may be what failed.
+        MessageBox.Show("modNorreLio Application-Sub ShowMessage:  " & _
                     Err.Number & " " & _
-                    Err.Description, True)
+                    Err.Description, "NorreLio Management Application", MessageBoxButtons.OK)
 
     End Sub
 
@@ -1655,7 +1644,7 @@ ErrorHandler:
         sQueryString = sQueryString & "("
         sQueryString = sQueryString & "[IDNumber] ASC, "
         sQueryString = sQueryString & "[ReunionID] ASC, "
-        sQueryString = sQueryString & "[ReunionActivityID](Asc) "
+        sQueryString = sQueryString & "[ReunionActivityID] ASC "
         sQueryString = sQueryString & ")WITH (PAD_INDEX = OFF, STATISTICS_NORECOMPUTE = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS = ON, ALLOW_PAGE_LOCKS = ON) ON [PRIMARY] "
         sQueryString = sQueryString & ") ON [PRIMARY]" & vbCrLf & vbCrLf
         sQueryString = sQueryString & " SET ANSI_PADDING OFF"
@@ -2001,6 +1990,9 @@ ErrorHandler:
 
         ' Set only after Send returns; a failure leaves the flag unchanged.
         bEmailSent = True
+        ' Disposing the message closes the attached file.
+        msg.Dispose()
+        smtp.Dispose()
 
         '************** INSTRUCTIONS FOR LOADING EMAIL SERVICES ENDS HERE
 
@@ -2011,6 +2003,8 @@ ErrorHandler:
 
 ErrorHandler:
 
+        If Not objAttachment Is Nothing Then objAttachment.Dispose()
+        If Not smtp Is Nothing Then smtp.Dispose()
         ModNorreLioApplication.ShowMessage("modNorreLio Application-Sub SendSMTPGMail:  " & _
                                  Err.Number & " " & _
                                  Err.Description, True)
@@ -2083,9 +2077,9 @@ ErrorHandler:
         iMonthDatePart = DatePart("m", Now())
         iDayDatePart = DatePart("d", Now())
         iYearDatePart = DatePart("yyyy", Now())
-        ' Month/day/year without leading zeros. SQL Server reads this literal according to the
-        ' session's date format, so a server set to day-first reads it the other way round.
-        sTodayDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
+        ' Year, month and day as yyyymmdd, which SQL Server reads the same whatever the session's
+        ' date format.
+        sTodayDate = iYearDatePart & Format(iMonthDatePart, "00") & Format(iDayDatePart, "00")
 
         sProgramVersion = Application.ProductVersion
 

@@ -56,9 +56,19 @@ Public Class SystemTablesTests
             Check(Messages.Last() = "Data Dictionary has been created", "created message")
             Check(Scalar("SELECT COUNT(*) FROM DataTables") = 8, "every table")
             Check(Scalar("SELECT COUNT(*) FROM DataDictionary WHERE TableName = 'Seniors' AND (FieldName = 'LastName' AND FieldType = 'String' OR FieldName = 'IDNumber' AND FieldType = 'Int32')") = 2, "rows from the columns")
+            Check(Scalar("SELECT FieldLength + '/' + Required FROM DataDictionary WHERE TableName = 'Seniors' AND FieldName = 'LastName'") = "50/Yes" AndAlso _
+                  Scalar("SELECT FieldLength + '/' + Required FROM DataDictionary WHERE TableName = 'Seniors' AND FieldName = 'FullName'") = "75/No", "lengths and required from the schema")
             .txtDataTable.Text = "SystemConfiguration"
             .cmdViewDictionary.PerformClick()
             Check(Dictionary().Contains("GMailAddress:String"), "new dictionary shown")
+            Scalar("CREATE TABLE [Team-Notes] (Note varchar(20) NULL)")
+            Messages.Clear()
+            .cmdDictionary.PerformClick()
+            Pump()
+            Check(Messages.Count = 1 AndAlso Messages(0).StartsWith("modNorreLio Application-Sub - CreateDataDictionary:"), "failed table reported")
+            .txtDataTable.Text = "Reunions"
+            .cmdViewDictionary.PerformClick()
+            Check(Messages.Count = 1 AndAlso Dictionary().Contains("Description:String"), "connection free after the failure")
         End With
     End Sub
 
