@@ -107,6 +107,7 @@ PROC_ERR:
         Cursor.Current = Cursors.WaitCursor
         On Error GoTo PROC_ERR
 
+        releaseObject(oSheet)
         oSheet = oWB.Sheets("Sheet1")           'This is the name of the individual worksheet in your workbook 
 
         iRow = 1
@@ -152,6 +153,11 @@ PROC_ERR:
 
 PROC_ERR:
         ShowMessage(Me.Name & " - LoadLabels:  " & Err.Number & " " & Err.Description, True)
+        oWB.Close()
+        oXL.Quit()
+        releaseObject(oXL)
+        releaseObject(oWB)
+        releaseObject(oSheet)
         Exit Sub
     End Sub
 
@@ -202,6 +208,7 @@ PROC_ERR:
         Cursor.Current = Cursors.WaitCursor
         On Error GoTo PROC_ERR
 
+        releaseObject(oSheet)
         oSheet = oWB.Sheets("Sheet1")           'This is the name of the individual worksheet in your workbook 
         iRow = 2
         Do
@@ -308,7 +315,9 @@ PROC_ERR:
         releaseObject(oWB)
         releaseObject(oSheet)
 
-        iRows = iRows - 1
+        ' iRow stops on the first row with no name, or at 5002 when the 5000-row limit ends the loop.
+        iRows = iRow - 2
+        If iRow > 5001 Then ShowMessage("Only the first 5000 rows of a spreadsheet are imported.", False)
 
         ShowMessage(iRows & " records have been imported.", False)
         Cursor.Current = Cursors.Default
@@ -316,6 +325,11 @@ PROC_ERR:
 
 PROC_ERR:
         ShowMessage(Me.Name & " - ImportRecords:  " & Err.Number & " " & Err.Description, True)
+        oWB.Close()
+        oXL.Quit()
+        releaseObject(oXL)
+        releaseObject(oWB)
+        releaseObject(oSheet)
         Exit Sub
     End Sub
 

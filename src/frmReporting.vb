@@ -232,8 +232,8 @@ Public Class frmReporting
 
                 xlApp.Quit()
 
-                ' Excel is released only after Quit, and the release happens only on this path.
-                ' Any earlier error leaves the instance running.
+                ' Excel is released only after Quit. The error handler does the same for an error
+                ' after Excel starts.
                 releaseObject(xlApp)
                 releaseObject(xlWorkBook)
                 releaseObject(xlWorkSheet)
@@ -241,10 +241,10 @@ Public Class frmReporting
                 ' sReportLocation holds only the folder picked in this session. Without one, the
                 ' message shows the full file path instead.
                 If sReportLocation = "" Then
-                    sReportLocation = sPath
+                    ShowMessage("Your new spreadsheet can be found at: " & sPath, False)
+                Else
+                    ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
                 End If
-
-                ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
             Else
                 ShowMessage("No records returned for query:  " & sReportString, False)
             End If
@@ -264,6 +264,11 @@ Public Class frmReporting
         Else
             ShowMessage(Me.Name & " - CreateSpreadsheet:  " & Err.Number & " " & Err.Description, True)
         End If
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close()
+        If xlApp IsNot Nothing Then xlApp.Quit()
+        releaseObject(xlApp)
+        releaseObject(xlWorkBook)
+        releaseObject(xlWorkSheet)
 
     End Sub
 
@@ -338,14 +343,15 @@ Public Class frmReporting
             sReportString += "ReunionAttendees.CheckedIn, ReunionAttendees.Notes as ReunionNotes "
             sReportString += "FROM Seniors "
             ' The LEFT JOIN gives null attendee columns to classmates with no ReunionAttendees
-            ' row. The final OR keeps those classmates when they are living and contactable.
-            sReportString += "LEFT JOIN ReunionAttendees ON Seniors.IDNumber = ReunionAttendees.IDNumber "
+            ' row for the chosen reunion. The final OR keeps those classmates when they are living
+            ' and contactable. iReunionID is an Integer, so only digits can reach this text.
+            sReportString += "LEFT JOIN ReunionAttendees ON Seniors.IDNumber = ReunionAttendees.IDNumber AND ReunionAttendees.ReunionID = " & iReunionID & " "
             sReportString += "WHERE (((Seniors.Deceased)=0) AND ((Seniors.DoNotContact)=0) "
             sReportString += "AND ((Seniors.CurrentName) Not Like '%Deceased%') "
             sReportString += "AND ((ReunionAttendees.Attendees) Is Null Or (ReunionAttendees.Attendees)='') "
             sReportString += "AND ((ReunionAttendees.NumberAttending) Is Null Or (ReunionAttendees.NumberAttending)=0) "
             sReportString += "AND ((ReunionAttendees.AmountPaid) Is Null Or (ReunionAttendees.AmountPaid)=0)) "
-            sReportString += "OR ((ReunionAttendees.IDNumber Is Null) and (Seniors.Deceased = 0) AND (Seniors.DoNotContact = 0)) "
+            sReportString += "OR ((ReunionAttendees.IDNumber Is Null) and (Seniors.Deceased = 0) AND (Seniors.DoNotContact = 0) AND (Seniors.CurrentName Not Like '%Deceased%')) "
         End If
 
 

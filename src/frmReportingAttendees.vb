@@ -224,9 +224,10 @@ Partial Public Class frmReportingAttendees
                 ' sReportLocation is empty when the path came from the saved default at load
                 ' rather than the folder dialog. In that case the full file path is shown.
                 If sReportLocation = "" Then
-                    sReportLocation = sPath
+                    ShowMessage("Your new spreadsheet can be found at: " & sPath, False)
+                Else
+                    ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
                 End If
-                ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
             Else 'No records in data reader
                 ShowMessage("No records returned for query:  " & sReportString, False)
             End If
@@ -244,6 +245,12 @@ ErrorRoutine:
         Else
             ShowMessage(Me.Name & " - CreateSpreadsheet:  " & Err.Number & " " & Err.Description, True)
         End If
+        ' Excel is closed and released as above, when the error came after it started.
+        If xlWorkBook IsNot Nothing Then xlWorkBook.Close()
+        If xlApp IsNot Nothing Then xlApp.Quit()
+        releaseObject(xlApp)
+        releaseObject(xlWorkBook)
+        releaseObject(xlWorkSheet)
     End Sub
 
     Private Sub BuildSQL()

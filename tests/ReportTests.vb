@@ -103,6 +103,26 @@ Public Class ReportTests
         Check(Messages.Count = 1 AndAlso Messages(0).StartsWith("No records returned for query:  SELECT"), "no rows message")
     End Sub
 
+    Public Shared Sub NotAttendingReportIsForTheChosenReunionAndLeavesOutDeceased()
+        NewDatabase("ReportNotAttending")
+        Dim iTenth As Integer = AddReunion("Tenth")
+        AddAttendee(AddClassmate("Adams", "Al", "TX", ""), iTenth, "Al", 50, 50, 0)
+        AddAttendee(AddClassmate("Brown", "Bo", "TX", ""), AddReunion("Twentieth"), "Bo", 50, 50, 0)
+        AddClassmate("Cole", "Cy", "TX", "")
+        Scalar("UPDATE Seniors SET CurrentName = 'Di Dunn (Deceased)' WHERE IDNumber = @p0", AddClassmate("Dunn", "Di", "TX", ""))
+        MyProject.Forms.frmMDI.GenerateClassMateReportsToolStripMenuItem.PerformClick()
+        Pump()
+        Dim sPath As String = IO.Path.Combine(NewFolder(), "NotAttending.xlsx")
+        With MyProject.Forms.frmReporting
+            .txtPath.Text = sPath
+            .RadioButton11.PerformClick()
+            .cmbReunions.SelectedIndex = .cmbReunions.FindString("Tenth")
+            .cmdCreateSpreadsheet.PerformClick()
+            Pump()
+        End With
+        Check(String.Join(",", ReadSheet(sPath).Skip(1).Select(Function(r) r(0))) = "Bo Brown,Cy Cole", "attending another reunion only is not attending this one; deceased by name left out")
+    End Sub
+
     Public Shared Sub AttendeeReportFiltersPaymentsWithMoneyColumns()
         NewDatabase("Attendees")
         Dim iReunion As Integer = AddReunion("Tenth")
