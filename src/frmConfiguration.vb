@@ -252,7 +252,7 @@ HandleErrors:
 
         If sLastUser <> Me.sLastUser Then
             sSQLString = sSQLString & "LastUser = @LastUser, "
-            dictParameters("@LastUser") = Me.sLastUser
+            dictParameters("@LastUser") = sLastUser
         End If
 
         If sProgramVersion <> Me.sProgramVersion Then

@@ -292,7 +292,7 @@ ErrTrap:
                     sEmailAddress = Trim$("" & TempDR("EmailAddress"))
                     sPhoneNumber = Trim$("" & TempDR("PhoneNumber"))
                     ' Any value other than 0 or False counts as set. This lets both bit and
-                    ' integer flag columns read correctly.
+                    ' integer flag columns read correctly. A NULL EmailVerified counts as not set.
                     If TempDR("Deceased") = 0 Or TempDR("Deceased") = False Then
                         bDeceased = False
                     Else
@@ -313,7 +313,7 @@ ErrTrap:
                     Else
                         bAddressVerified = True
                     End If
-                    If TempDR("EmailVerified") = 0 Or TempDR("EmailVerified") = False Then
+                    If IsDBNull(TempDR("EmailVerified")) OrElse (TempDR("EmailVerified") = 0 Or TempDR("EmailVerified") = False) Then
                         bEmailVerified = False
                     Else
                         bEmailVerified = True
@@ -416,7 +416,7 @@ ErrTrap:
         If Not sSelectedVar = "" Then
             ' Column 1 holds the padded ID text built in LoadListView. CInt drops the zeros again,
             ' so "00042" gives 42.
-            sIDNumberLocal = SeniorsListView.SelectedItems(0).SubItems(1).Text 'Access IDNumber
+            sIDNumberLocal = lvsItem.SubItems(1).Text 'Access IDNumber
             ' The leading 0 keeps an empty string convertible: "" becomes "0" and converts to 0
             ' instead of raising an error.
             iIDNumberLocalVar = CInt(0 & sIDNumberLocal) ' Convert to integer for search.
@@ -791,9 +791,10 @@ ErrTrap:
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
 
-        ' Sets the form-level ID and name from the labels, not from the list selection.
+        ' Sets the form-level ID, and a local name, from the labels, not from the list selection.
+        ' The local leaves the loaded sFullName as it was, so a later save still sees an edited name.
         iIDNumber = CInt(0 & lblIDNumber.Text)
-        sFullName = Trim$("" & lblFullName.Text)
+        Dim sFullName As String = Trim$("" & lblFullName.Text)
         Dim iResponse As Integer = 0
 
         ' When either is blank no record is loaded, so there is nothing to delete.

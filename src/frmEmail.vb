@@ -220,7 +220,8 @@ L0:
                     bDoNotContact = srSeniorsInfo("DoNotContact")
                     bReunionCommittee = srSeniorsInfo("ReunionCommittee")
                     bAddressVerified = srSeniorsInfo("AddressVerified")
-                    bEmailVerified = srSeniorsInfo("EmailVerified")
+                    ' A NULL EmailVerified, which the unverified filter gathers, reads as False.
+                    bEmailVerified = Not IsDBNull(srSeniorsInfo("EmailVerified")) AndAlso srSeniorsInfo("EmailVerified")
                     bPhoneVerified = srSeniorsInfo("PhoneVerified")
                     ' NumberAttending exists only in the attendee query, so reading it for any
                     ' other filter would fail.
@@ -526,7 +527,7 @@ L0:
         ' A click on empty space finds no item, leaves the name blank, and changes nothing.
         If sNextName <> "" Then
             ' Column 1 holds the zero-padded ID, which CInt(0 & ...) turns back into a number.
-            sIDNumber = SeniorsListView.SelectedItems(0).SubItems(1).Text
+            sIDNumber = objNextItem.SubItems(1).Text
             iIDNumber = CInt(0 & sIDNumber)
             ' Uses the single-ID overload, which blanks the record count and disables Next and
             ' Send All. A pick from the list can therefore only be sent on its own.
@@ -596,7 +597,7 @@ L0:
                     bDoNotContact = srClassmate("DoNotContact")
                     bReunionCommittee = srClassmate("ReunionCommittee")
                     bAddressVerified = srClassmate("AddressVerified")
-                    bEmailVerified = srClassmate("EmailVerified")
+                    bEmailVerified = Not IsDBNull(srClassmate("EmailVerified")) AndAlso srClassmate("EmailVerified")
                     bPhoneVerified = srClassmate("PhoneVerified")
                     sNotes = Trim("" & srClassmate("Notes"))
                     Me.lblIDNumber.Text = CStr(iIDNumber)

@@ -42,6 +42,9 @@ Public Class ClassmateTests
             Check(Messages.Contains("Do you wish to save your changes?") AndAlso Scalar("SELECT City FROM Seniors WHERE IDNumber = 2") = "Springfield", "switching asks; No discards")
             Check(.lblIDNumber.Text = "1" AndAlso .lblFullName.Text = "Ann Zeller" AndAlso .txtCurrentName.Text = "Ann Adams" AndAlso .txtCity.Text = "Springfield", "classmate shown")
             Check(.chkDoNotContact.Checked AndAlso .lblWarning.Text = "Do Not Contact" AndAlso .cmdDelete.Enabled, "flags shown")
+            .SeniorsListView.SelectedItems.Clear()                          ' a control-click takes the row out of the selection
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(.SeniorsListView, {EventArgs.Empty})
+            Check(.lblIDNumber.Text = "1" AndAlso .lblFullName.Text = "Ann Zeller", "control-click keeps the row under the pointer")
             .txtCity.Text = "Shelbyville"
             .chkEmailVerified.Checked = True
             .cmdEditName.PerformClick()
@@ -56,6 +59,19 @@ Public Class ClassmateTests
             Check(Scalar("SELECT FirstName + '|' + LastName + '|' + FullName + '|' + City + '|' + CurrentName FROM Seniors WHERE IDNumber = 1") = "Anne|Zell|Anne Zell|Shelbyville|Ann Adams", "row saved")
             Check(Scalar("SELECT EmailVerified FROM Seniors WHERE IDNumber = 1") = True AndAlso Scalar("SELECT DoNotContact FROM Seniors WHERE IDNumber = 1") = True, "flags saved")
             Check(Names().Contains("Anne Zell#00001") AndAlso .lblIDNumber.Text = "", "list reloaded, form cleared")
+        End With
+    End Sub
+
+    Public Shared Sub ClassmateWithNullEmailVerifiedOpens()
+        Answers.Enqueue(DialogResult.Yes)                               ' as NewDatabase, with Seniors made first in the form whose flags allow NULL
+        StartAndLogin("ClassNull" & DateTime.Now.ToString("HHmmssfff"))
+        GetType(frmEmail).Assembly.GetType("NorreLio.modNorreLioApplication").GetMethod("CreateSeniorsTable2", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+        MyProject.Forms.frmTables.cmdCreate.PerformClick()
+        Pump()
+        Scalar("INSERT INTO Seniors (FirstName, LastName, FullName, Deceased, DoNotContact, ReunionCommittee, AddressVerified, PhoneVerified) VALUES ('Cal', 'Clark', 'Cal Clark', 0, 0, 0, 0, 0)")
+        With OpenClassmates()
+            ClickRow(.SeniorsListView, "Cal Clark")
+            Check(.lblFullName.Text = "Cal Clark" AndAlso Not .chkEmailVerified.Checked, "NULL EmailVerified reads as not verified")
         End With
     End Sub
 

@@ -9,22 +9,35 @@ Public Class EmailTests
         Scalar("INSERT INTO Seniors (FirstName, LastName, FullName, CurrentLastName, CurrentName, EmailAddress, City, State, Zip, Country, PhoneNumber, AddressLine1, " &
                "Deceased, DoNotContact, ReunionCommittee, EmailVerified, AddressVerified, PhoneVerified, DoNotInclude) " &
                "VALUES (@p0, @p1, @p0 + ' ' + @p1, @p7, @p0 + ' ' + @p7, @p2, 'Lakeview', 'OH', '44000', 'USA', '555-0100', '1 Main St', @p3, @p4, @p5, @p6, 0, 0, 0)",
-               sFirst, sLast, sEmail, sFlags.Contains("D"), sFlags.Contains("N"), sFlags.Contains("C"), sFlags.Contains("V"), If(sCurrentLast, sLast))
+               sFirst, sLast, sEmail, sFlags.Contains("D"), sFlags.Contains("N"), sFlags.Contains("C"), If(sFlags.Contains("?"), DBNull.Value, sFlags.Contains("V")), If(sCurrentLast, sLast))
     End Sub
 
     ''' <summary>
     ''' A new database with five classmates who may be emailed and four who may not; given a Gmail
-    ''' password, SMTP is turned on in Configuration Options and the user logs in again.
+    ''' password, SMTP is turned on in Configuration Options and the user logs in again. Given
+    ''' bNullFlags, Seniors takes CreateSeniorsTable2's form, whose flags allow NULL, and Cal's
+    ''' EmailVerified is NULL.
     ''' </summary>
-    Private Shared Sub OpenWithClassmates(Optional ByVal sGMailPassword As String = "")
+    Private Shared Sub OpenWithClassmates(Optional ByVal sGMailPassword As String = "", Optional ByVal bNullFlags As Boolean = False)
         For Each sVariable As String In {"NORRELIO_OUTBOX", "NORRELIO_SMTP_MAIL"}
             If Directory.Exists(Environment.GetEnvironmentVariable(sVariable)) Then Array.ForEach(Directory.GetFiles(Environment.GetEnvironmentVariable(sVariable)), AddressOf File.Delete)
         Next
         bSMTPEmail = False                             ' as in a program started afresh
-        Dim sDatabase As String = NewDatabase("Email")
+        Dim sDatabase As String = "Email" & DateTime.Now.ToString("HHmmssfff")
+        If bNullFlags Then                             ' as NewDatabase, with Seniors made first
+            Answers.Enqueue(DialogResult.Yes)
+            StartAndLogin(sDatabase)
+            GetType(frmEmail).Assembly.GetType("NorreLio.modNorreLioApplication").GetMethod("CreateSeniorsTable2", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+            Scalar("ALTER TABLE Seniors ADD DoNotInclude bit NULL")
+            MyProject.Forms.frmTables.cmdCreate.PerformClick()
+            Pump()
+            Messages.Clear()
+        Else
+            sDatabase = NewDatabase("Email")
+        End If
         AddClassmate("Ann", "Adams", "ann@example.org", "CV", "Young")
         AddClassmate("Bob", "Baker", "bob@example.org", "V")
-        AddClassmate("Cal", "Clark", "cal@example.org")
+        AddClassmate("Cal", "Clark", "cal@example.org", If(bNullFlags, "?", ""))
         AddClassmate("Dee", "Dunn", "dee@example.org", "C")
         AddClassmate("Eve", "Evans", "eve@example.org")
         AddClassmate("Gus", "Gone", "gus@example.org", "D")
@@ -169,7 +182,7 @@ Public Class EmailTests
     End Sub
 
     Public Shared Sub GatherByEachFilterAndPickFromTheList()
-        OpenWithClassmates()
+        OpenWithClassmates(bNullFlags:=True)
         Scalar("INSERT INTO Reunions (Description, ReunionDate, ChargePerAttendee) VALUES ('Picnic', '2026-07-04', 10)")
         Dim iReunionID As Integer = Scalar("SELECT MAX(ReunionID) FROM Reunions")
         For Each sName As String In {"Bob", "Cal", "Gus", "Eve"}
@@ -200,6 +213,11 @@ Public Class EmailTests
             MyProject.Forms.frmMDI.Location = New Drawing.Point(0, 0)     ' the list on screen, for the click
             ClickRow(.SeniorsListView, "Ann Young")
             Check(.lblSalutation.Text = "Dear Ann," AndAlso .lblCurrentLastName.Text = "Young" AndAlso .cmdSend.Enabled AndAlso Not .cmdNext.Enabled AndAlso Not .cmdSendAll.Enabled, "picked one to send alone")
+            ClickRow(.SeniorsListView, "Cal Clark")
+            Check(.lblSalutation.Text = "Dear Cal," AndAlso .lblEmail.Text = "cal@example.org" AndAlso .cmdSend.Enabled, "picked one whose EmailVerified is NULL")
+            .SeniorsListView.SelectedItems.Clear()                          ' a control-click takes the row out of the selection
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(.SeniorsListView, {EventArgs.Empty})
+            Check(.lblSalutation.Text = "Dear Cal," AndAlso Not Messages.Any(Function(m) m.StartsWith("frmEmail")), "control-click keeps the row under the pointer")
         End With
     End Sub
 
