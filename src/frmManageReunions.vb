@@ -261,11 +261,15 @@ ErrorHandler:
         lblTotalActivitiesDue.Text = ""
         lblProcessing.Text = ""
 
-        'Clear out activity controls
+        'Clear out activity controls and the values loaded into them
         txtActivityCount.Text = ""
         txtActivityAttendees.Text = ""
         lblActivityCharge.Text = ""
         txtActivityNotes.Text = ""
+        iActivityNumberAttending = 0
+        sActivityAttendees = ""
+        dActivityAmountDue = 0.0
+        sActivityNotes = ""
 
         ' Reunion clicks pass True so the reunion list is not rebuilt while it is being clicked.
         ' LoadReunionsListView clears every item, and the click handler still reads
@@ -950,7 +954,9 @@ ErrorHandler:
         sSQLNames = "Update ReunionAttendees Set "
 
         If dTempActivityAmountDue <> dActivityAmountDue Then
-            sSQLNames += "ActivitiesAmtDue = '" & dTempActivityAmountDue & "', "
+            ' The loaded total of all activities takes this activity's new charge in place of its old one.
+            dTempTotalActivitiesDue = dTempTotalActivitiesDue - dActivityAmountDue + dTempActivityAmountDue
+            sSQLNames += "ActivitiesAmtDue = '" & dTempTotalActivitiesDue & "', "
         End If
 
         If bTempCheckedIn <> bCheckedIn Then

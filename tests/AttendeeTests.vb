@@ -56,6 +56,28 @@ Public Class AttendeeTests
         Check(Messages.SequenceEqual({"Your changes have been saved.", "Your changes have been saved."}), "no errors")
     End Sub
 
+    Public Shared Sub SavingAnActivityKeepsTheOtherActivitiesInTheTotal()
+        OpenWithReunionAndClassmate()
+        Scalar("INSERT INTO ReunionActivities (ReunionID, Description, ChargePerAttendee) VALUES (1, @p0, 20)", "Picnic")
+        Scalar("INSERT INTO ReunionAttendees (IDNumber, ReunionID, NumberAttending, AmountDue, AmountPaid, ActivitiesAmtDue, CheckedIn) VALUES (1, 1, 0, 0, 0, 80, 0)")
+        Scalar("INSERT INTO ReunionActivityAttendees (IDNumber, ReunionID, ReunionActivityID, NumberAttending, AmountDue, CheckedIn) VALUES (1, 1, 1, 2, 60, 0), (1, 1, 2, 1, 20, 0)")
+        With MyProject.Forms.frmManageReunions
+            ' Opening a classmate rebuilds the lists, so the picnic shows.
+            ClickRow(.ReunionsListView, "Class of 1980 - 50th")
+            ClickRow(.SeniorsListView, "Ann Ames")
+            ClickRow(.ReunionsListView, "Picnic")
+            ClickRow(.SeniorsListView, "Ann Ames")
+            TypeAndLeave(.txtActivityCount, "2")
+            .cmdSave.PerformClick()
+            Check(Scalar("SELECT ActivitiesAmtDue FROM ReunionAttendees") = 100D, "60 for dinner and 40 for the picnic")
+            ClickRow(.ReunionsListView, "Class of 1980 - 50th")
+            ClickRow(.SeniorsListView, "Ann Ames")
+            .txtNotes.Text = "Vegetarian"
+            .cmdSave.PerformClick()
+        End With
+        Check(Scalar("SELECT ActivitiesAmtDue FROM ReunionAttendees") = 100D, "reunion save keeps the total")
+    End Sub
+
     Public Shared Sub ClassmateNeedsReunionAndUnsavedChangesAreOffered()
         OpenWithReunionAndClassmate()
         With MyProject.Forms.frmManageReunions
