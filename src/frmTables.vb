@@ -251,9 +251,9 @@ ErrorRoutine:
         Else
 
             If chkRequired.Checked Then
-                sFieldNull = "NULL"
-            Else
                 sFieldNull = "NOT NULL Default 0"
+            Else
+                sFieldNull = "NULL"
             End If
 
             If IsNumeric(sFieldLength) Then

@@ -41,6 +41,13 @@ Public Class SystemTablesTests
             Check(Messages.Last() = "The field has been added!", "added message")
             Check(Scalar("SELECT COUNT(*) FROM Seniors WHERE Nickname IS NULL") = 0, "new column")
             Check(Scalar("SELECT FieldType + FieldLength + Notes FROM DataDictionary WHERE TableName = 'Seniors' AND FieldName = 'Nickname'") = "varchar(30)User Added Field", "dictionary row")
+            .txtFieldToAdd.Text = "Guests"
+            .cmbFieldType.Text = "int"
+            .txtFieldLength.Text = ""
+            .chkRequired.Checked = True
+            .cmdAddField.PerformClick()
+            Scalar("INSERT INTO Seniors (LastName, FirstName) VALUES ('Ames', 'Ann')")
+            Check(Scalar("SELECT COUNT(*) FROM Seniors WHERE Nickname IS NULL AND Guests = 0") = 1, "only the required field is NOT NULL, with its default")
             Messages.Clear()
             .txtTableToEdit.Text = "Nowhere"
             .cmdAddField.PerformClick()
