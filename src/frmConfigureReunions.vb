@@ -24,6 +24,7 @@ Public Class frmConfigureReunions
     ''' True after SaveChanges completes; VerifyChanges then skips its prompt. ClearForm resets it.
     ''' </summary>
     Dim bRecordSaved As Boolean = False
+    ' True once SaveActivityChanges leaves nothing unsaved; ClearActivity resets it.
     Dim bActivityRecordSaved As Boolean = False
     Dim sNotes As String = ""
     Dim dChargePerAttendee As Double = 0
@@ -242,8 +243,10 @@ Public Class frmConfigureReunions
 
         If iActivityID > 0 Then
             ' SaveActivityChanges reloads the list itself when it writes a row. When it finds no
-            ' activity change it returns without reloading.
+            ' activity change it returns without reloading. When it fails it has shown the error,
+            ' and nothing is reported as saved.
             SaveActivityChanges()
+            If bActivityRecordSaved = False Then Exit Sub
         Else
             Call LoadListView()
         End If
@@ -398,12 +401,12 @@ moduleError:
         ' take out the last ", "
 
         If sTempQueryString = "Update ReunionActivities Set " Then
-            bActivityRecordSaved = False
+            bActivityRecordSaved = True
 
             Cursor.Current = Cursors.Default
 
-            ' Returns without reloading the list and leaves bActivityRecordSaved False when
-            ' nothing differs from the loaded values.
+            ' Returns without reloading the list when nothing differs from the loaded values; with
+            ' nothing left to save, bActivityRecordSaved is True. A failed save leaves it False.
             Exit Sub
         End If
 
@@ -1445,8 +1448,8 @@ moduleError:
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         ' SaveChanges sets bRecordSaved, so the ClearForm that follows does not ask again. If
-        ' SaveChanges stops in its error handler, the flag is not set, and ClearForm may still
-        ' ask.
+        ' SaveChanges stops in its error handler, or its activity save fails, the flag is not set,
+        ' and ClearForm may still ask.
         Call SaveChanges()
         Call ClearForm()
     End Sub
@@ -1498,13 +1501,15 @@ moduleError:
     End Sub
     ''' <summary>
     ''' After the save, ClearActivity resets iActivityID to 0, so later change checks ignore the
-    ''' activity tab. The confirmation appears whether or not any activity field changed.
+    ''' activity tab. The confirmation appears whether or not any activity field changed. A failed
+    ''' save has shown its error and leaves the tab with the user's edits.
     ''' </summary>
     Private Sub cmdSaveActivity_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveActivity.Click
 
         ' Save Changes of the selected activity
 
         Call SaveActivityChanges()
+        If bActivityRecordSaved = False Then Exit Sub
 
         ' clear the activity form
         Call ClearActivity()
@@ -1519,11 +1524,18 @@ moduleError:
         ' This button adds a new activity to an existing reunion.
         ' You have to pull up the details of the reunion first
 
+        If iReunionID = 0 Then
+            ShowMessage("Please select a reunion first.", False)
+            Exit Sub
+        End If
+
         ' if there is an Activity record currently being displayed, save any changes first
 
         If iActivityID > 0 Then
-            ' The loaded activity is saved without asking before the new one is added.
+            ' The loaded activity is saved without asking before the new one is added. If the save
+            ' fails, its edits stay on the tab and no activity is added.
             Call SaveActivityChanges()
+            If bActivityRecordSaved = False Then Exit Sub
             Call ClearActivity()
         End If
 

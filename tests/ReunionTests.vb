@@ -25,6 +25,10 @@ Public Class ReunionTests
             .tabReunions.SelectedTab = .TabPage2
             .cmdActivity.PerformClick()
             Check(.txtActivityDescription.Text = "Enter Description Here", "new activity loaded")
+            .txtActivityCharge.Text = "3.0.0"
+            .cmdSaveActivity.PerformClick()
+            Check(Not Messages.Contains("Your Activity changes have been saved.") AndAlso .txtActivityCharge.Text = "3.0.0" AndAlso .lblActivityID.Text <> "", "failed save keeps the edits")
+            Messages.Clear()
             .txtActivityDescription.Text = "Dinner"
             .txtActivityCharge.Text = "30"
             .cmdSaveActivity.PerformClick()
