@@ -157,7 +157,7 @@ Public Class frmGenerateKeys
 
                     'Update the Values
                     sQueryString = "Update ProductKeyListing "
-                    sQueryString = sQueryString & "Set iMenuOptions = " & lClaculatedKey
+                    sQueryString = sQueryString & "Set iMenuOptions = " & lClaculatedKey & " "
                     sQueryString = sQueryString & "Where IDNumber = " & lIDNumber
 
                     InsertIntoTable(sQueryString)
