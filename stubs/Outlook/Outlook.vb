@@ -68,6 +68,10 @@ Public Class MailItem
                     client.PickupDirectoryLocation = pickup
                     client.Send(message)
                 End Using
+                ' Mono's Attachment.Dispose leaves the file open, so each attachment's stream is closed here.
+                For Each sent As Attachment In message.Attachments
+                    sent.ContentStream.Close()
+                Next
             End Using
 
             For Each written As String In Directory.GetFiles(pickup, "*.eml")
