@@ -240,11 +240,7 @@ Public Class frmReporting
 
                 ' sReportLocation holds only the folder picked in this session. Without one, the
                 ' message shows the full file path instead.
-                If sReportLocation = "" Then
-                    ShowMessage("Your new spreadsheet can be found at: " & sPath, False)
-                Else
-                    ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
-                End If
+                ShowMessage("Your new spreadsheet can be found at: " & If(sReportLocation = "", sPath, sReportLocation), False)
             Else
                 ShowMessage("No records returned for query:  " & sReportString, False)
             End If

@@ -223,11 +223,7 @@ Partial Public Class frmReportingAttendees
 
                 ' sReportLocation is empty when the path came from the saved default at load
                 ' rather than the folder dialog. In that case the full file path is shown.
-                If sReportLocation = "" Then
-                    ShowMessage("Your new spreadsheet can be found at: " & sPath, False)
-                Else
-                    ShowMessage("Your new spreadsheet can be found at: " & sReportLocation, False)
-                End If
+                ShowMessage("Your new spreadsheet can be found at: " & If(sReportLocation = "", sPath, sReportLocation), False)
             Else 'No records in data reader
                 ShowMessage("No records returned for query:  " & sReportString, False)
             End If

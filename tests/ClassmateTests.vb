@@ -63,11 +63,7 @@ Public Class ClassmateTests
     End Sub
 
     Public Shared Sub ClassmateWithNullEmailVerifiedOpens()
-        Answers.Enqueue(DialogResult.Yes)                               ' as NewDatabase, with Seniors made first in the form whose flags allow NULL
-        StartAndLogin("ClassNull" & DateTime.Now.ToString("HHmmssfff"))
-        GetType(frmEmail).Assembly.GetType("NorreLio.modNorreLioApplication").GetMethod("CreateSeniorsTable2", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
-        MyProject.Forms.frmTables.cmdCreate.PerformClick()
-        Pump()
+        NewDatabase("ClassNull", True)
         Scalar("INSERT INTO Seniors (FirstName, LastName, FullName, Deceased, DoNotContact, ReunionCommittee, AddressVerified, PhoneVerified) VALUES ('Cal', 'Clark', 'Cal Clark', 0, 0, 0, 0, 0)")
         With OpenClassmates()
             ClickRow(.SeniorsListView, "Cal Clark")

@@ -23,18 +23,8 @@ Public Class EmailTests
             If Directory.Exists(Environment.GetEnvironmentVariable(sVariable)) Then Array.ForEach(Directory.GetFiles(Environment.GetEnvironmentVariable(sVariable)), AddressOf File.Delete)
         Next
         bSMTPEmail = False                             ' as in a program started afresh
-        Dim sDatabase As String = "Email" & DateTime.Now.ToString("HHmmssfff")
-        If bNullFlags Then                             ' as NewDatabase, with Seniors made first
-            Answers.Enqueue(DialogResult.Yes)
-            StartAndLogin(sDatabase)
-            GetType(frmEmail).Assembly.GetType("NorreLio.modNorreLioApplication").GetMethod("CreateSeniorsTable2", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
-            Scalar("ALTER TABLE Seniors ADD DoNotInclude bit NULL")
-            MyProject.Forms.frmTables.cmdCreate.PerformClick()
-            Pump()
-            Messages.Clear()
-        Else
-            sDatabase = NewDatabase("Email")
-        End If
+        Dim sDatabase As String = NewDatabase("Email", bNullFlags)
+        If bNullFlags Then Scalar("ALTER TABLE Seniors ADD DoNotInclude bit NULL")
         AddClassmate("Ann", "Adams", "ann@example.org", "CV", "Young")
         AddClassmate("Bob", "Baker", "bob@example.org", "V")
         AddClassmate("Cal", "Clark", "cal@example.org", If(bNullFlags, "?", ""))

@@ -142,10 +142,12 @@ Public Class TestRunner
     ''' Logs in to a new, empty database, agrees to create the tables, and creates them in System
     ''' Tables, as a new user does.
     ''' </summary>
-    Public Shared Function NewDatabase(ByVal sPrefix As String) As String
+    Public Shared Function NewDatabase(ByVal sPrefix As String, Optional ByVal bNullableFlags As Boolean = False) As String
         Dim sDatabase As String = sPrefix & DateTime.Now.ToString("HHmmssfff")
         Answers.Enqueue(DialogResult.Yes)
         StartAndLogin(sDatabase)
+        ' Given bNullableFlags, Seniors is made first in CreateSeniorsTable2's form, whose flags allow NULL.
+        If bNullableFlags Then GetType(frmEmail).Assembly.GetType("NorreLio.modNorreLioApplication").GetMethod("CreateSeniorsTable2", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, Nothing)
         MyProject.Forms.frmTables.cmdCreate.PerformClick()
         Pump()
         Messages.Clear()
