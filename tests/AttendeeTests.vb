@@ -1,4 +1,4 @@
-' Job 9: Manage Reunion Attendee Data records a classmate's attendance at a reunion and its
+' Manage Reunion Attendee Data records a classmate's attendance at a reunion and its
 ' activities, and Calculate works out amounts due and balances.
 Imports System.Reflection
 Imports NorreLio.My

@@ -1,4 +1,4 @@
-' Job 7: Manage Classmate Data (frmContactManagement).
+' Manage Classmate Data (frmContactManagement).
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 

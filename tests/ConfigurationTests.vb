@@ -1,4 +1,4 @@
-' Job 5: Configuration Options (frmConfiguration).
+' Configuration Options (frmConfiguration).
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 

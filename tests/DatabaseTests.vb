@@ -1,4 +1,4 @@
-' Jobs 1 to 3 against the SQL Server stand-in: log in, create a new database, upgrade version 1.
+' Against the SQL Server stand-in: log in, create a new database, upgrade version 1.
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 

@@ -1,4 +1,4 @@
-' Job 13: Email Campaign Manager (frmEmail), sending through Outlook (the outbox stand-in) or SMTP.
+' Email Campaign Manager (frmEmail), sending through Outlook (the outbox stand-in) or SMTP.
 Imports System.IO
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner

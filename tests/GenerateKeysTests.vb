@@ -1,4 +1,4 @@
-' Job 14: Generate Keys builds keys from PKBulkSource x PKKeyPositions, works out their
+' Generate Keys builds keys from PKBulkSource x PKKeyPositions, works out their
 ' iMenuOptions, and formats phone numbers and zip codes.
 Imports System.IO
 Imports NorreLio.My

@@ -1,4 +1,4 @@
-' Job 10: Import Spreadsheet Data (frmImport).
+' Import Spreadsheet Data (frmImport).
 Imports ClosedXML.Excel
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner

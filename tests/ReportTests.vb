@@ -1,4 +1,4 @@
-' Job 11: Generate ClassMate Reports (frmReporting); job 12: Generate Reunion Attendee Reports
+' Generate ClassMate Reports (frmReporting) and Generate Reunion Attendee Reports
 ' (frmReportingAttendees).
 Imports ClosedXML.Excel
 Imports NorreLio.My

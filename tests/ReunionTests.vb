@@ -1,4 +1,4 @@
-' Job 8: Configure Reunions lists reunions with their activities, adds, saves and deletes them.
+' Configure Reunions lists reunions with their activities, adds, saves and deletes them.
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 

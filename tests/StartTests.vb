@@ -1,4 +1,4 @@
-' Job 1 (start and log in), job 4 (product key) and job 15 (About, Exit).
+' Start and log in, Enter Product Key, and About and Exit.
 Imports System.Reflection
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner

@@ -1,4 +1,4 @@
-' Job 6: System Tables (frmTables). Creating the system tables is tested in DatabaseTests.
+' System Tables (frmTables). Creating the system tables is tested in DatabaseTests.
 Imports NorreLio.My
 Imports NorreLio.Tests.TestRunner
 
