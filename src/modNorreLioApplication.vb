@@ -77,7 +77,7 @@ Module modNorreLioApplication
     Public iDayDatePart As Integer = 0
     Public iYearDatePart As Integer = 0
     ''' <summary>
-    ''' Filled by GetSystemParameters as month/day/year without leading zeros.
+    ''' Filled by GetSystemParameters as yyyymmdd.
     ''' </summary>
     Public sTodayDate As String = ""
 
@@ -113,8 +113,6 @@ Module modNorreLioApplication
 
         'Subroutine:  AddAField
         'Purpose:  If needed, adds a field to the tables, used for upgrades
-
-        Dim sNotInTable As String = ""
 
         On Error GoTo ErrorHandler
 
@@ -184,7 +182,6 @@ ErrorHandler:
         'Purpose:  Creates the data import format
 
         Dim sTableNamePrevious As String = ""
-        Dim sTableName As String = ""
         Dim sDataType As String = ""
         Dim sLength As String = ""
         Dim sFieldName As String = ""
@@ -192,10 +189,8 @@ ErrorHandler:
         Dim sNotes As String = ""
         Dim sWholeName As String = ""
         Dim iBLoc As Integer = 0
-        Dim iSpace As Integer = 0
-        Dim iCount As Integer = 0
         Dim sDefault As String = ""
-        Dim iCol As DataColumn
+        Dim TableColumn As DataColumn
 
         On Error GoTo ErrorHandler
 
@@ -238,7 +233,6 @@ ErrorHandler:
                     ' keeping equal names next to each other.
                     If Not sTableNamePrevious = sWholeName Then
                         sTableNamePrevious = sWholeName
-                        sTableNamePrevious = sWholeName
                         ' Names that start with "sys", "dt" or "u" are skipped. A user table whose
                         ' name starts with any of those is left out of the rebuilt dictionary.
                         If Not ((Mid(sWholeName, 1, 3) = "sys") Or _
@@ -266,29 +260,27 @@ ErrorHandler:
                             NewAdapter2.MissingSchemaAction = MissingSchemaAction.AddWithKey
                             NewAdapter2.Fill(gSelectDataSet2)
 
-                            For Each iCol In gSelectDataSet2.Tables(0).Columns
+                            For Each TableColumn In gSelectDataSet2.Tables(0).Columns
 
                                 sLength = ""
                                 sFieldName = ""
                                 sDataType = ""
 
-                                sLength = iCol.MaxLength
-                                sFieldName = iCol.ColumnName
-                                sDataType = iCol.DataType.Name
+                                sLength = TableColumn.MaxLength
+                                sFieldName = TableColumn.ColumnName
+                                ' DataColumn.DataType.Name gives the .NET type name, such as String
+                                ' or Int32. These rows therefore differ from the SQL type names that
+                                ' CreateRecords writes, such as varchar or int.
+                                sDataType = TableColumn.DataType.Name
 
                                 ' Required is written as "No" for columns that accept nulls and
                                 ' "Yes" for all others.
-                                If iCol.AllowDBNull Then
+                                If TableColumn.AllowDBNull Then
                                     sAllowNulls = "No"
                                 Else
                                     sAllowNulls = "Yes"
                                 End If
 
-                                ' sTableName is reused to hold the type. DataColumn.DataType.Name
-                                ' gives the .NET type name, such as String or Int32. These rows
-                                ' therefore differ from the SQL type names that CreateRecords
-                                ' writes, such as varchar or int.
-                                sTableName = sDataType
                                 sDefault = ""
                                 ' Single quotes are removed so the name can sit inside the quoted
                                 ' literals of the insert below.
@@ -308,7 +300,7 @@ ErrorHandler:
                                 ' point.
                                 sQueryString = sQueryString & "Values ('" & sWholeName & "', "
                                 sQueryString = sQueryString & "'" & sFieldName & "', "
-                                sQueryString = sQueryString & "'" & sTableName & "', "
+                                sQueryString = sQueryString & "'" & sDataType & "', "
                                 sQueryString = sQueryString & "'" & sLength & "', "
                                 sQueryString = sQueryString & "'" & sDefault & "', "
                                 sQueryString = sQueryString & "'" & sAllowNulls & "', "
@@ -319,7 +311,6 @@ ErrorHandler:
                                 NewCommand3.ExecuteNonQuery()
 
                                 sFieldName = ""
-                                sTableName = ""
                                 sLength = ""
                                 sDefault = ""
                                 sAllowNulls = ""
@@ -2155,8 +2146,7 @@ ErrorHandler:
         ' by CreateSystemTables.
         If Err.Number = 5 Then
             iResponse = MsgBox("Table not found. Do you wish to create your system database tables now?", MsgBoxStyle.YesNo, "NorreLio Management System")
-            ' 6 is MsgBoxResult.Yes.
-            If iResponse = 6 Then
+            If iResponse = MsgBoxResult.Yes Then
                 bCreateDatabase = True
                 ShowMessage("After login, you will create your system database.")
             End If
