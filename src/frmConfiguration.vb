@@ -192,12 +192,9 @@ HandleErrors:
         Dim sGMailPassword As String = ""
         Dim sDefaultSpreadsheetLocation As String = ""
         Dim sDefaultReunionSpreadsheetLocation As String = ""
-        Dim bError As Boolean = False
 
         Dim iLength As Integer = 0
-        Dim iPosition As Integer = 0
         Dim sSQLString As String = ""
-        Dim sCriteria As String = ""
         Dim sUpdateString As String = ""
         Dim dictParameters As New Dictionary(Of String, Object)
 
@@ -223,10 +220,8 @@ HandleErrors:
         sGMailPassword = Trim("" & txtGMailPassword.Text)
         sDefaultSpreadsheetLocation = Trim("" & txtDefaultSpreadsheetLocation.Text)
         sDefaultReunionSpreadsheetLocation = Trim("" & txtDefaultReunionSpreadsheetLocation.Text)
-        bError = False
 
         sSQLString = ""
-        iPosition = 0
 
         sSQLString = "Update SystemConfiguration Set "
         ' The locals declared above shadow the fields of the same name, so the plain name is the
@@ -346,7 +341,7 @@ HandleErrors:
         Dim sGMailPassword As String = ""
         Dim sDefaultSpreadsheetLocation As String = ""
         Dim sDefaultReunionSpreadsheetLocation As String = ""
-        Dim bError As Boolean = False
+        Dim bChangesFound As Boolean = False
 
         iRecordID = 0 & lblRecordID.Text
         iDatabaseVersion = 0 & lblDatabaseVersion.Text
@@ -370,19 +365,19 @@ HandleErrors:
 
         ' These comparisons must match the columns checked in SaveChanges, or the prompt and the
         ' save will disagree about what changed.
-        If iRecordID <> Me.iRecordID Then bError = True
-        If iDatabaseVersion <> Me.iDatabaseVersion Then bError = True
-        If sFirstUse <> Me.sFirstUse Then bError = True
-        If sLastUse <> Me.sLastUse Then bError = True
-        If sLastUser <> Me.sLastUser Then bError = True
-        If sProgramVersion <> Me.sProgramVersion Then bError = True
-        If sProductKey <> Me.sProductKey Then bError = True
-        If bUseSMTP <> Me.bUseSMTP Then bError = True
-        If sGMailAddress <> Me.sGMailAddress Then bError = True
-        If sGMailPassword <> Me.sGMailPassword Then bError = True
-        If sDefaultSpreadsheetLocation <> gsDefaultSpreadsheetLocation Then bError = True
-        If sDefaultReunionSpreadsheetLocation <> gsDefaultReunionSpreadsheetLocation Then bError = True
-        If bError = True Then
+        If iRecordID <> Me.iRecordID Then bChangesFound = True
+        If iDatabaseVersion <> Me.iDatabaseVersion Then bChangesFound = True
+        If sFirstUse <> Me.sFirstUse Then bChangesFound = True
+        If sLastUse <> Me.sLastUse Then bChangesFound = True
+        If sLastUser <> Me.sLastUser Then bChangesFound = True
+        If sProgramVersion <> Me.sProgramVersion Then bChangesFound = True
+        If sProductKey <> Me.sProductKey Then bChangesFound = True
+        If bUseSMTP <> Me.bUseSMTP Then bChangesFound = True
+        If sGMailAddress <> Me.sGMailAddress Then bChangesFound = True
+        If sGMailPassword <> Me.sGMailPassword Then bChangesFound = True
+        If sDefaultSpreadsheetLocation <> gsDefaultSpreadsheetLocation Then bChangesFound = True
+        If sDefaultReunionSpreadsheetLocation <> gsDefaultReunionSpreadsheetLocation Then bChangesFound = True
+        If bChangesFound = True Then
             iResponse = MsgBox("Do you wish to save your changes?", MsgBoxStyle.YesNo, "NorreLio Management System")
             If iResponse = MsgBoxResult.Yes Then
                 Call SaveChanges()

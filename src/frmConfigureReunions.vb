@@ -69,7 +69,7 @@ Public Class frmConfigureReunions
 
         ' Save any changes or additions made to the set of fields
 
-        Dim iTempDescriptionLength As Integer = 0
+        Dim iTempLength As Integer = 0
 
         Dim sTempDescription As String = ""
         Dim sTempReunionDate As String = ""
@@ -85,11 +85,8 @@ Public Class frmConfigureReunions
         Dim sTempContactEmail As String = ""
 
         Dim iTempCapacity As Integer = 0
-        Dim bTempRecordSaved As Boolean = False
         Dim sTempNotes As String = ""
-        Dim sTempFieldList As String = ""
         Dim dTempCharge As Double = 0
-        Dim bTempChangesNeeded As Boolean = False
 
         Dim sTempQueryString As String = ""
 
@@ -134,7 +131,7 @@ Public Class frmConfigureReunions
         sTempNotes = Trim("" & txtNotes.Text)
 
         sTempQueryString = ""
-        iTempDescriptionLength = 0
+        iTempLength = 0
         sTempQueryString = "Update Reunions Set "
 
         ' check each field for possible changes
@@ -223,11 +220,11 @@ Public Class frmConfigureReunions
 
             Cursor.Current = Cursors.Default
         Else
-            iTempDescriptionLength = Len(sTempQueryString)
+            iTempLength = Len(sTempQueryString)
             ' Every SET clause ends in ", ", so the last two characters are cut. For example,
             ' "Update Reunions Set Notes = 'x', " becomes "Update Reunions Set Notes = 'x' "
             ' before the WHERE clause is added.
-            sTempQueryString = Mid(sTempQueryString, 1, iTempDescriptionLength - 2) & " "
+            sTempQueryString = Mid(sTempQueryString, 1, iTempLength - 2) & " "
 
             sTempQueryString = sTempQueryString & "Where ReunionID = " & iReunionID
 
@@ -235,8 +232,8 @@ Public Class frmConfigureReunions
                 gconDatabaseCNX.Open()
             End If
 
-            Dim cmdToExecute1 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sTempQueryString, gconDatabaseCNX)
-            cmdToExecute1.ExecuteNonQuery()
+            Dim cmdToExecute As SqlClient.SqlCommand = New SqlClient.SqlCommand(sTempQueryString, gconDatabaseCNX)
+            cmdToExecute.ExecuteNonQuery()
         End If
 
         ' if an existing Activity is selected then change those details as well.
@@ -422,8 +419,8 @@ moduleError:
             gconDatabaseCNX.Open()
         End If
 
-        Dim cmdToExecute1 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sTempQueryString, gconDatabaseCNX)
-        cmdToExecute1.ExecuteNonQuery()
+        Dim cmdToExecute As SqlClient.SqlCommand = New SqlClient.SqlCommand(sTempQueryString, gconDatabaseCNX)
+        cmdToExecute.ExecuteNonQuery()
 
         Cursor.Current = Cursors.Default
 
@@ -452,13 +449,11 @@ moduleError:
         Cursor.Current = Cursors.WaitCursor
 
         Dim sTempDescription As String = ""
-        Dim sReunionDate As String = ""
+        Dim sTempDate As String = ""
 
-        Dim iTempID As Integer = 0
         Dim sTempReunionID As String = ""
         Dim sTempActivityID As String = ""
-        Dim itempReunionID As Integer = 0
-        Dim itempActivityID As Integer = 0
+        Dim iTempReunionID As Integer = 0
 
         ReunionsListView.Clear()
         ReunionsListView.Columns.Clear()
@@ -472,11 +467,6 @@ moduleError:
         Dim itemX As New ListViewItem
         Dim sTempData(4) As String
 
-        Dim TempIDString As String = ""
-
-        Dim iCounter As Integer = 0
-        Dim iTempLabelLength As Integer = 0
-
         ' check how many Reunions are on file
 
         sQueryString = "Select ReunionID, Description, ReunionDate "
@@ -488,31 +478,31 @@ moduleError:
         End If
 
         Dim cmdToExecute As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
-        Dim sdrStudent As SqlClient.SqlDataReader = cmdToExecute.ExecuteReader()
+        Dim sdrReunion As SqlClient.SqlDataReader = cmdToExecute.ExecuteReader()
 
-        Using sdrStudent
+        Using sdrReunion
 
-            If sdrStudent.HasRows Then
+            If sdrReunion.HasRows Then
 
-                While sdrStudent.Read()
+                While sdrReunion.Read()
 
-                    itempReunionID = 0 & sdrStudent("ReunionID")
-                    sTempReunionID = itempReunionID
+                    iTempReunionID = 0 & sdrReunion("ReunionID")
+                    sTempReunionID = iTempReunionID
 
-                    sTempDescription = Trim("" & sdrStudent("Description"))
+                    sTempDescription = Trim("" & sdrReunion("Description"))
 
-                    If IsDate(sdrStudent("ReunionDate")) = True Then
-                        iMonthDatePart = DatePart("m", sdrStudent("ReunionDate"))
-                        iDayDatePart = DatePart("d", sdrStudent("ReunionDate"))
-                        iYearDatePart = DatePart("yyyy", sdrStudent("ReunionDate"))
-                        sReunionDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
+                    If IsDate(sdrReunion("ReunionDate")) = True Then
+                        iMonthDatePart = DatePart("m", sdrReunion("ReunionDate"))
+                        iDayDatePart = DatePart("d", sdrReunion("ReunionDate"))
+                        iYearDatePart = DatePart("yyyy", sdrReunion("ReunionDate"))
+                        sTempDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
                     Else
-                        sReunionDate = ""
+                        sTempDate = ""
 
                     End If
 
                     sTempData(0) = sTempDescription
-                    sTempData(1) = sReunionDate
+                    sTempData(1) = sTempDate
                     sTempData(2) = sTempReunionID
                     ' An empty ActivityID marks this as a reunion row.
                     sTempData(3) = ""
@@ -525,7 +515,7 @@ moduleError:
 
                     sQueryString = "SELECT ReunionActivityID, ReunionID, Description, ActivityDate "
                     sQueryString = sQueryString + "FROM ReunionActivities "
-                    sQueryString = sQueryString + "WHERE ReunionID = " & itempReunionID & " "
+                    sQueryString = sQueryString + "WHERE ReunionID = " & iTempReunionID & " "
                     sQueryString = sQueryString + "ORDER BY ReunionActivityID"
 
                     ' The outer reader still holds gconDatabaseCNX. A SqlConnection allows only
@@ -544,8 +534,8 @@ moduleError:
 
                             While sdrActivity.Read()
 
-                                itempReunionID = 0 & sdrActivity("ReunionID")
-                                sTempReunionID = itempReunionID
+                                iTempReunionID = 0 & sdrActivity("ReunionID")
+                                sTempReunionID = iTempReunionID
 
                                 sTempActivityID = Trim("" & sdrActivity("ReunionActivityID"))
 
@@ -555,16 +545,16 @@ moduleError:
                                     iMonthDatePart = DatePart("m", sdrActivity("ActivityDate"))
                                     iDayDatePart = DatePart("d", sdrActivity("ActivityDate"))
                                     iYearDatePart = DatePart("yyyy", sdrActivity("ActivityDate"))
-                                    sReunionDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
+                                    sTempDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
                                 Else
-                                    sReunionDate = ""
+                                    sTempDate = ""
 
                                 End If
 
                                 ' The five leading spaces indent activities under their reunion.
                                 ' The click handler trims them, so they do not affect selection.
                                 sTempData(0) = "     " & sTempDescription
-                                sTempData(1) = sReunionDate
+                                sTempData(1) = sTempDate
                                 sTempData(2) = sTempReunionID
                                 sTempData(3) = sTempActivityID
 
@@ -604,7 +594,7 @@ moduleError:
         Dim sListItem As String = ""
         Dim iTempReunionID As Integer = 0
         Dim sTempReunionID As String = ""
-        Dim iActivityID As Integer = 0
+        Dim iTempActivityID As Integer = 0
 
         Dim sTempActivityID As String = ""
 
@@ -632,15 +622,15 @@ moduleError:
             sTempActivityID = ReunionsListView.SelectedItems(0).SubItems(3).Text
             ' Reunion rows carry an empty ActivityID column, so "0" & "" gives 0 and the branch
             ' below opens the facility tab instead of an activity.
-            iActivityID = 0 & sTempActivityID
+            iTempActivityID = 0 & sTempActivityID
 
             Call FillRecord(iTempReunionID)
 
             ' open the Activity tab only if there is an Activity ID value showing
-            If iActivityID > 0 Then
+            If iTempActivityID > 0 Then
                 ' FillActivity filters on iReunionID, so it must run after FillRecord has set the
                 ' reunion.
-                Call FillActivity(iActivityID)
+                Call FillActivity(iTempActivityID)
                 tabReunions.SelectedTab = TabPage2
             Else
                 tabReunions.SelectedTab = TabPage1
@@ -717,7 +707,6 @@ moduleError:
         ' clear the Add New Description, if need be
         txtAddDescription.Text = ""
 
-        txtAddDescription.Text = ""
         grpAddNew.Visible = False
 
         tabReunions.SelectedTab = TabPage1
@@ -819,24 +808,24 @@ moduleError:
             gconDatabaseCNX.Open()
         End If
 
-        Dim cmdToExecute2 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
-        Dim sdrStudent As SqlClient.SqlDataReader = cmdToExecute2.ExecuteReader()
+        Dim cmdToExecute As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
+        Dim sdrReunion As SqlClient.SqlDataReader = cmdToExecute.ExecuteReader()
 
-        Using sdrStudent
+        Using sdrReunion
 
-            If sdrStudent.HasRows Then
+            If sdrReunion.HasRows Then
 
-                While sdrStudent.Read()
+                While sdrReunion.Read()
 
-                    sDescription = Trim("" & sdrStudent("Description"))
+                    sDescription = Trim("" & sdrReunion("Description"))
 
                     ' The raw text is replaced by the m/d/yyyy form when the column holds a date,
                     ' and by "" when it does not. This matches how SaveChanges formats the picker.
-                    sReunionDate = Trim("" & sdrStudent("ReunionDate"))
-                    If IsDate(sdrStudent("ReunionDate")) = True Then
-                        iMonthDatePart = DatePart("m", sdrStudent("ReunionDate"))
-                        iDayDatePart = DatePart("d", sdrStudent("ReunionDate"))
-                        iYearDatePart = DatePart("yyyy", sdrStudent("ReunionDate"))
+                    sReunionDate = Trim("" & sdrReunion("ReunionDate"))
+                    If IsDate(sdrReunion("ReunionDate")) = True Then
+                        iMonthDatePart = DatePart("m", sdrReunion("ReunionDate"))
+                        iDayDatePart = DatePart("d", sdrReunion("ReunionDate"))
+                        iYearDatePart = DatePart("yyyy", sdrReunion("ReunionDate"))
                         sReunionDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
                         ' The picker is switched back to the short format before its Text is set,
                         ' so the loaded date shows instead of the blank custom format.
@@ -849,21 +838,21 @@ moduleError:
                     ' "0" & value turns a null charge into 0. A stored 25.5 becomes "025.5" and
                     ' converts back to 25.5, so the text box shows a value that reads back
                     ' unchanged.
-                    dChargePerAttendee = 0 & sdrStudent("ChargePerAttendee")
+                    dChargePerAttendee = 0 & sdrReunion("ChargePerAttendee")
 
-                    sStartTime = Trim("" & sdrStudent("StartTime"))
-                    sFacility = Trim("" & sdrStudent("Facility"))
-                    sFacilityAddress = Trim("" & sdrStudent("FacilityAddress"))
-                    sFacilityCity = Trim("" & sdrStudent("FacilityCity"))
-                    sFacilityState = Trim("" & sdrStudent("FacilityState"))
-                    sFacilityZip = Trim("" & sdrStudent("FacilityZip"))
-                    sFacilityCountry = Trim("" & sdrStudent("FacilityCountry"))
-                    sFacilityPhone = Trim("" & sdrStudent("FacilityPhone"))
-                    sFacilityContact = Trim("" & sdrStudent("FacilityContact"))
-                    sContactEmail = Trim("" & sdrStudent("ContactEmail"))
-                    iFacilityCapacity = 0 & sdrStudent("FacilityCapacity")
+                    sStartTime = Trim("" & sdrReunion("StartTime"))
+                    sFacility = Trim("" & sdrReunion("Facility"))
+                    sFacilityAddress = Trim("" & sdrReunion("FacilityAddress"))
+                    sFacilityCity = Trim("" & sdrReunion("FacilityCity"))
+                    sFacilityState = Trim("" & sdrReunion("FacilityState"))
+                    sFacilityZip = Trim("" & sdrReunion("FacilityZip"))
+                    sFacilityCountry = Trim("" & sdrReunion("FacilityCountry"))
+                    sFacilityPhone = Trim("" & sdrReunion("FacilityPhone"))
+                    sFacilityContact = Trim("" & sdrReunion("FacilityContact"))
+                    sContactEmail = Trim("" & sdrReunion("ContactEmail"))
+                    iFacilityCapacity = 0 & sdrReunion("FacilityCapacity")
 
-                    sNotes = Trim("" & sdrStudent("Notes"))
+                    sNotes = Trim("" & sdrReunion("Notes"))
 
                     ' populate the fields
                     lblReunionID.Text = iReunionID
@@ -905,12 +894,6 @@ moduleError:
     Private Sub FillActivity(ByVal ilActivityID As Integer)
         On Error GoTo moduleError
 
-        Dim iTempMonth As Integer = 0
-        Dim iTempDay As Integer = 0
-        Dim iTempYear As Integer = 0
-        Dim sTempReunionDate As String = ""
-
-
         Cursor.Current = Cursors.WaitCursor
 
         ' Set before the query, so iActivityID holds this ID even when no row is found.
@@ -927,22 +910,22 @@ moduleError:
             gconDatabaseCNX.Open()
         End If
 
-        Dim cmdToExecute2 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
-        Dim sdrStudent As SqlClient.SqlDataReader = cmdToExecute2.ExecuteReader()
+        Dim cmdToExecute As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
+        Dim sdrActivity As SqlClient.SqlDataReader = cmdToExecute.ExecuteReader()
 
-        Using sdrStudent
+        Using sdrActivity
 
-            If sdrStudent.HasRows Then
+            If sdrActivity.HasRows Then
 
-                While sdrStudent.Read()
+                While sdrActivity.Read()
 
-                    sActivityDescription = Trim("" & sdrStudent("Description"))
+                    sActivityDescription = Trim("" & sdrActivity("Description"))
 
-                    sActivityDate = Trim("" & sdrStudent("ActivityDate"))
-                    If IsDate(sdrStudent("ActivityDate")) = True Then
-                        iMonthDatePart = DatePart("m", sdrStudent("ActivityDate"))
-                        iDayDatePart = DatePart("d", sdrStudent("ActivityDate"))
-                        iYearDatePart = DatePart("yyyy", sdrStudent("ActivityDate"))
+                    sActivityDate = Trim("" & sdrActivity("ActivityDate"))
+                    If IsDate(sdrActivity("ActivityDate")) = True Then
+                        iMonthDatePart = DatePart("m", sdrActivity("ActivityDate"))
+                        iDayDatePart = DatePart("d", sdrActivity("ActivityDate"))
+                        iYearDatePart = DatePart("yyyy", sdrActivity("ActivityDate"))
                         sActivityDate = iMonthDatePart & "/" & iDayDatePart & "/" & iYearDatePart
                         dteActivityDate.Format = DateTimePickerFormat.Short
                         dteActivityDate.Text = sActivityDate
@@ -950,18 +933,18 @@ moduleError:
                         sActivityDate = ""
                     End If
 
-                    iActivityCapacity = 0 & sdrStudent("FacilityCapacity")
-                    sActivityLocation = Trim("" & sdrStudent("Facility"))
-                    sActivityContact = Trim("" & sdrStudent("FacilityContact"))
-                    dActivityCharge = 0 & sdrStudent("ChargePerAttendee")
-                    sActivityEmail = Trim("" & sdrStudent("ContactEmail"))
-                    sActivityPhone = Trim("" & sdrStudent("FacilityPhone"))
-                    sActivityStart = Trim("" & sdrStudent("StartTime"))
-                    sActivityAddress = Trim("" & sdrStudent("FacilityAddress"))
-                    sActivityCity = Trim("" & sdrStudent("FacilityCity"))
-                    sActivityState = Trim("" & sdrStudent("FacilityState"))
-                    sActivityZip = Trim("" & sdrStudent("FacilityZip"))
-                    sActivityCountry = Trim("" & sdrStudent("FacilityCountry"))
+                    iActivityCapacity = 0 & sdrActivity("FacilityCapacity")
+                    sActivityLocation = Trim("" & sdrActivity("Facility"))
+                    sActivityContact = Trim("" & sdrActivity("FacilityContact"))
+                    dActivityCharge = 0 & sdrActivity("ChargePerAttendee")
+                    sActivityEmail = Trim("" & sdrActivity("ContactEmail"))
+                    sActivityPhone = Trim("" & sdrActivity("FacilityPhone"))
+                    sActivityStart = Trim("" & sdrActivity("StartTime"))
+                    sActivityAddress = Trim("" & sdrActivity("FacilityAddress"))
+                    sActivityCity = Trim("" & sdrActivity("FacilityCity"))
+                    sActivityState = Trim("" & sdrActivity("FacilityState"))
+                    sActivityZip = Trim("" & sdrActivity("FacilityZip"))
+                    sActivityCountry = Trim("" & sdrActivity("FacilityCountry"))
 
                     ' populate the fields
 
@@ -1003,8 +986,6 @@ moduleError:
             ' SaveChanges sets bRecordSaved, so a clear right after a save asks nothing.
             Exit Sub
         End If
-
-        Dim iTempDescriptionLength As Integer = 0
 
         Dim sTempDescription As String = ""
         Dim sTempReunionDate As String = ""
@@ -1222,9 +1203,8 @@ moduleError:
         If bTempChangesNeeded = True Or bTempChangesNeededActivity = True Then
             iResponse = MsgBox("Do you wish to save your changes?", MsgBoxStyle.YesNo, "NorreLio Management System")
 
-            ' 6 is the MsgBox result for Yes. Answering No discards the edits, because the calling
-            ' ClearForm blanks the form next.
-            If iResponse = 6 Then
+            ' Answering No discards the edits, because the calling ClearForm blanks the form next.
+            If iResponse = MsgBoxResult.Yes Then
                 Call SaveChanges()
             End If
 
@@ -1246,7 +1226,7 @@ moduleError:
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
-        Dim iTemp As Integer = 0
+        Dim iResponse As Integer = 0
 
         ' Delete the Reunion from all relevant tables
 
@@ -1259,9 +1239,9 @@ moduleError:
 
         ' check to see if the user really wants to delete this Reunion
 
-        iTemp = MsgBox("Are you sure you want to delete the record for " & sDescription & "?", MsgBoxStyle.YesNo, "NorreLio Management System")
+        iResponse = MsgBox("Are you sure you want to delete the record for " & sDescription & "?", MsgBoxStyle.YesNo, "NorreLio Management System")
 
-        If iTemp = vbYes Then
+        If iResponse = vbYes Then
             'delete Reunion from database
             sQueryString = "Delete from Reunions "
             sQueryString += "Where ReunionID = " & iReunionID
@@ -1403,17 +1383,17 @@ moduleError:
         End If
 
         Dim cmdToExecute1 As SqlClient.SqlCommand = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
-        Dim sdrStudent As SqlClient.SqlDataReader = cmdToExecute1.ExecuteReader()
+        Dim sdrReunion As SqlClient.SqlDataReader = cmdToExecute1.ExecuteReader()
 
-        Using sdrStudent
+        Using sdrReunion
 
-            If sdrStudent.HasRows Then
+            If sdrReunion.HasRows Then
 
-                While sdrStudent.Read()
+                While sdrReunion.Read()
 
                     ' As in AddNewActivity, the rows are sorted by descending ID, so the first
                     ' positive ID is the highest one with this description.
-                    iTempReunionID = 0 & sdrStudent("ReunionID")
+                    iTempReunionID = 0 & sdrReunion("ReunionID")
 
                     If iTempReunionID > 0 Then
                         Exit While
