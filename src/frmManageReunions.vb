@@ -44,8 +44,6 @@ Public Class frmManageReunions
         Dim bChanges As Boolean = False
         Dim iNewIDNumber As Integer = 0
         Dim sTempAttendees As String = ""
-        Dim iTempID As Integer = 0
-        Dim iTempActivityID As Integer = 0
         Dim iTempNumberAttending As Integer = 0
         Dim iTempActivityNumberAttending As Integer = 0
         Dim sTempActivityAttendees As String = ""
@@ -60,9 +58,6 @@ Public Class frmManageReunions
         Dim bTempActivityCheckedIn As Boolean = False
         Dim sTempNotes As String = ""
         Dim sTempActivityNotes As String = ""
-        Dim sTempFullName As String = ""
-
-        Dim sReunionDate As String = ""
 
         If bRecordSaved = True Then Exit Sub
 
@@ -325,7 +320,6 @@ ErrorHandler:
         Dim iReunionID As Integer = 0
         Dim sTempID As String = ""
         Dim sTempText As String = ""
-        Dim iTempActivityID As Integer = 0
         Dim iActivityID As Integer = 0
 
         On Error GoTo ErrorHandler
@@ -377,20 +371,18 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' Despite its name, the parameter is a reunion ID, and inside this routine it hides the
-    ''' iIDNumber field. iReunionID here is the form field. There is no error handler, so errors go
-    ''' to the caller's handler.
+    ''' The parameter is a reunion ID; iReunionID here is the form field. There is no error
+    ''' handler, so errors go to the caller's handler.
     ''' </summary>
-    Public Sub FillReunion(ByVal iIDNumber As Integer)
+    Public Sub FillReunion(ByVal iTempReunionID As Integer)
         'This routine will populate the lblReunionID & lblReunionDescription
         Dim sDescription As String = ""
-        Dim sReunionID As String = ""
         Dim sReunionDate As String = ""
         Dim sqlSelect As SqlCommand
 
         sQueryString = "Select ReunionID, Description, ReunionDate, ChargePerAttendee "
         sQueryString += "FROM Reunions "
-        sQueryString += "Where ReunionID = " & iIDNumber & " "
+        sQueryString += "Where ReunionID = " & iTempReunionID & " "
 
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
         sqlSelect = New SqlCommand(sQueryString, gconDatabaseCNX)
@@ -399,7 +391,6 @@ ErrorHandler:
                 If .HasRows = True Then
                     While MyReader.Read()
                         iReunionID = CInt(0 & MyReader.Item("ReunionID"))
-                        sReunionID = iReunionID
                         sDescription = Trim("" & MyReader.Item("Description"))
                         If IsDate(MyReader.Item("ReunionDate")) Then
                             ' The date is built from DatePart as month/day/year with no zero
@@ -412,7 +403,7 @@ ErrorHandler:
                         Else
                             sReunionDate = ""
                         End If
-                        iReunionID = iIDNumber
+                        iReunionID = iTempReunionID
                         lblReunionID.Text = iReunionID
                         lblReunionDescription.Text = sDescription
                         lblReunionDate.Text = sReunionDate
@@ -676,16 +667,14 @@ ErrorHandler:
         ReunionsListView.Columns.Add("ReunionID")
         ReunionsListView.Columns.Add("ActivityID")
 
-        Dim sLastName As String = ""
-        Dim sLine As String = ""
+        Dim sDescription As String = ""
         Dim sReunionDate As String = ""
         Dim sqlSelect As SqlClient.SqlCommand
         Dim sTempActivityID As String = ""
         Dim sTempReunionID As String = ""
-        Dim itm1 As New ListViewItem()
+        Dim itmRow As New ListViewItem()
         Dim values(4) As String
         Dim iReunionID As Integer = 0
-        Dim iActivityID As Integer = 0
 
         On Error GoTo ErrorHandler
 
@@ -703,7 +692,7 @@ ErrorHandler:
                         sTempReunionID = iReunionID
 
                         'Get Reunion description
-                        sLastName = Trim("" & MyReader.Item("Description"))
+                        sDescription = Trim("" & MyReader.Item("Description"))
 
                         'Get reunion date
                         If IsDate(MyReader.Item("ReunionDate")) Then
@@ -715,15 +704,15 @@ ErrorHandler:
                             sReunionDate = ""
                         End If
 
-                        values(0) = sLastName
+                        values(0) = sDescription
                         values(1) = sReunionDate
                         values(2) = sTempReunionID
                         ' An empty ActivityID marks a reunion row; ReunionsListView_Click reads it
                         ' as 0.
                         values(3) = ""
 
-                        itm1 = New ListViewItem(values)
-                        ReunionsListView.Items.Add(itm1)
+                        itmRow = New ListViewItem(values)
+                        ReunionsListView.Items.Add(itmRow)
 
                         'Reunion Activities
                         sQueryString = "SELECT ReunionActivityID, ReunionID, Description, ActivityDate "
@@ -746,7 +735,7 @@ ErrorHandler:
                                     sTempActivityID = Trim("" & MyReader2.Item("ReunionActivityID"))
 
                                     'Get activity description
-                                    sLastName = Trim("" & MyReader2.Item("Description"))
+                                    sDescription = Trim("" & MyReader2.Item("Description"))
                                     'Get reunion activity date
                                     If IsDate(MyReader2.Item("ActivityDate")) Then
                                         iMonthDatePart = DatePart("m", MyReader2.Item("ActivityDate"), FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
@@ -759,13 +748,13 @@ ErrorHandler:
 
                                     ' The leading spaces indent activity rows beneath their
                                     ' reunion; the list is ordered reunion by reunion.
-                                    values(0) = "     " & sLastName
+                                    values(0) = "     " & sDescription
                                     values(1) = sReunionDate
                                     values(2) = sTempReunionID
                                     values(3) = sTempActivityID
 
-                                    itm1 = New ListViewItem(values)
-                                    ReunionsListView.Items.Add(itm1)
+                                    itmRow = New ListViewItem(values)
+                                    ReunionsListView.Items.Add(itmRow)
                                 End While
 
                             End If
@@ -790,14 +779,11 @@ ErrorHandler:
         SeniorsListView.Columns.Clear()
         SeniorsListView.Scrollable = True
 
-        Dim sFirstName As String = ""
-        Dim sLastName As String = ""
-        Dim sLine As String = ""
+        Dim sName As String = ""
         Dim sqlSelect As SqlClient.SqlCommand
         Dim sTempIDNumber As String = ""
-        Dim itm1 As New ListViewItem()
+        Dim itmRow As New ListViewItem()
         Dim values(2) As String
-        Dim iTempIDNumber As Integer = 0
         Dim iLength As Integer = 0
 
         Cursor.Current = Cursors.WaitCursor
@@ -834,13 +820,13 @@ ErrorHandler:
                         ' Mid from position 3 keeps "00042".
                         iLength = Len(sTempIDNumber)
                         sTempIDNumber = Mid(sTempIDNumber, iLength - 4, 5)
-                        sLastName = Trim("" & MyReader.Item("FullName"))
+                        sName = Trim("" & MyReader.Item("FullName"))
 
-                        values(0) = sLastName
+                        values(0) = sName
                         values(1) = sTempIDNumber
 
-                        itm1 = New ListViewItem(values)
-                        SeniorsListView.Items.Add(itm1)
+                        itmRow = New ListViewItem(values)
+                        SeniorsListView.Items.Add(itmRow)
                     End While
                 End If
 
@@ -864,13 +850,9 @@ ErrorHandler:
     Private Sub SaveChanges()
 
         Dim sSQLNames As String = "Update ReunionAttendees Set "
-        Dim sWhereClause As String = ""
-        Dim bRequired As Boolean = False
         Dim iLength As Integer = 0
         Dim iNewIDNumber As Integer = 0
         Dim sTempAttendees As String = ""
-        Dim iTempID As Integer = 0
-        Dim iTempActivityID As Integer = 0
         Dim iTempNumberAttending As Integer = 0
         Dim iTempActivityNumberAttending As Integer = 0
         Dim sTempActivityAttendees As String = ""
@@ -885,7 +867,6 @@ ErrorHandler:
         Dim bTempActivityCheckedIn As Boolean = False
         Dim sTempNotes As String = ""
         Dim sTempActivityNotes As String = ""
-        Dim sReunionDate As String = ""
 
         If bRecordSaved = True Then Exit Sub
 
@@ -1111,7 +1092,7 @@ ErrorHandler:
             sTempID = SeniorsListView.SelectedItems(0).SubItems(1).Text
             ' The ID is read before FillRecord, because FillRecord rebuilds this list. The zero
             ' padding added by LoadListView drops out here: "00042" gives 42.
-            iIDNumber = CInt(0 & "" & sTempID)
+            iIDNumber = CInt(0 & sTempID)
 
             'Fill Record
             Call FillRecord(iIDNumber, iReunionID)
@@ -1231,10 +1212,6 @@ ErrorHandler:
 
     Private Sub txtActivityCount_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtActivityCount.LostFocus
         Dim iNumberAttending As Integer = 0
-        Dim dAmountDue As Double = 0.0
-        Dim dTempActivitiesDue As Double = 0.0
-        Dim dAmountPaid As Double = 0.0
-        Dim dBalance As Double = 0.0
         Dim dActivityTotalDue As Double = 0.0
 
         iNumberAttending = CInt(0 & txtActivityCount.Text)
@@ -1267,15 +1244,6 @@ ErrorHandler:
     ''' </summary>
     Private Sub CalculateActivities()
 
-        Dim dTotalDue As Double = 0.0
-        Dim dActivityCharge As Double = 0.0
-        Dim dTotalActivityCharge As Double = 0.0
-        Dim dAmountDue As Double = 0.0
-        Dim dAmountPaid As Double = 0.0
-        Dim dBalance As Double = 0.0
-        Dim dTotalActivitiesDue As Double = 0.0
-        Dim iNumberAttending As Integer = 0
-
         On Error GoTo ErrorHandler
 
         'Activities first
@@ -1289,21 +1257,20 @@ ErrorHandler:
 
         Dim iReunionActivityID As Integer = 0
         Dim dChargePerAttendee As Double = 0.0
-        Dim dNumberAttending As Double = 0.0
 
         sQueryString = "SELECT ReunionID, ReunionActivityID, ChargePerAttendee, Description "
         sQueryString += "FROM ReunionActivities "
         sQueryString += "WHERE ReunionID = " & iReunionID & " "
         sQueryString += "ORDER BY ReunionActivityID"
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
-        Dim cmdActivities2 As New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
+        Dim cmdActivities As New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
         Dim sTempDescription As String = ""
-        Using MyReader3 As SqlClient.SqlDataReader = cmdActivities2.ExecuteReader()
-            If MyReader3.HasRows Then
-                While MyReader3.Read()
-                    iReunionActivityID = CInt(0 & MyReader3.Item("ReunionActivityID"))
-                    dChargePerAttendee = CDbl(0 & MyReader3.Item("ChargePerAttendee"))
-                    sTempDescription = Trim("" & MyReader3.Item("Description"))
+        Using MyReader As SqlClient.SqlDataReader = cmdActivities.ExecuteReader()
+            If MyReader.HasRows Then
+                While MyReader.Read()
+                    iReunionActivityID = CInt(0 & MyReader.Item("ReunionActivityID"))
+                    dChargePerAttendee = CDbl(0 & MyReader.Item("ChargePerAttendee"))
+                    sTempDescription = Trim("" & MyReader.Item("Description"))
 
                     ' Refresh repaints the label at once; the loop runs on the form's thread, so
                     ' the label would otherwise not update until the loop ends.
@@ -1341,13 +1308,9 @@ ErrorHandler:
     ''' </summary>
     Private Sub CalculateReunions()
         Dim dTotalDue As Double = 0.0
-        Dim dActivityCharge As Double = 0.0
-        Dim dTotalActivityCharge As Double = 0.0
-        Dim dAmountDue As Double = 0.0
         Dim dAmountPaid As Double = 0.0
         Dim dBalance As Double = 0.0
         Dim dTotalActivitiesDue As Double = 0.0
-        Dim iNumberAttending As Integer = 0
         Dim dChargePerAttendee As Double = 0.0
 
         On Error GoTo ErrorHandler
@@ -1400,15 +1363,13 @@ ErrorHandler:
             End If
         End Using
 
-        Dim dTempTotalActivitiesDue As Double = 0.0
-
         'Now calculate the reunion if the charge per person > 0
         sQueryString = "SELECT ReunionID, ChargePerAttendee, Description "
         sQueryString += "FROM Reunions "
         sQueryString += "WHERE ReunionID = " & iReunionID & " "
         If gconDatabaseCNX3.State = ConnectionState.Closed Then gconDatabaseCNX3.Open()
-        Dim cmdActivity2 As New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX3)
-        Using MyReader As SqlClient.SqlDataReader = cmdActivity2.ExecuteReader()
+        Dim cmdReunion As New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX3)
+        Using MyReader As SqlClient.SqlDataReader = cmdReunion.ExecuteReader()
             If MyReader.HasRows Then
                 While MyReader.Read()
                     dChargePerAttendee = CDbl(0 & MyReader.Item("ChargePerAttendee"))

@@ -38,7 +38,7 @@ Public Class frmTables
     Private Sub LoadListView()
 
         ' Declare local variables
-        Dim sTheStudent As String = ""
+        Dim sTheTable As String = ""
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -48,8 +48,6 @@ Public Class frmTables
         TablesListView.Scrollable = True ' Set the control to scroll
 
         TablesListView.Columns.Add("Table Names") ' Add the column heading
-
-        Dim NewItem As New ListViewItem
 
         On Error GoTo ErrorRoutine
 
@@ -83,9 +81,9 @@ Public Class frmTables
                 ' If so then read them 1 by 1 from the database
                 Do While reader.Read()
 
-                    sTheStudent = Trim("" & reader("Name"))
+                    sTheTable = Trim("" & reader("Name"))
 
-                    NewItem = TablesListView.Items.Add(sTheStudent) ' Add the table name to the ListView
+                    TablesListView.Items.Add(sTheTable) ' Add the table name to the ListView
 
                 Loop
 
@@ -117,7 +115,7 @@ ErrorRoutine:
         ' Declare local variables
         Dim loPoint As Point
         Dim loItem As ListViewItem
-        Dim sThePerson As String = ""
+        Dim sTheTable As String = ""
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -130,16 +128,16 @@ ErrorRoutine:
                                                     loPoint.Y)
 
         If Not IsNothing(loItem) Then
-            sThePerson = Trim("" & loItem.Text)
+            sTheTable = Trim("" & loItem.Text)
         End If
 
         ' If a table was selected then show its data dictionary
-        If sThePerson <> "" Then
+        If sTheTable <> "" Then
 
-            txtDataTable.Text = sThePerson
-            txtTableToEdit.Text = sThePerson
+            txtDataTable.Text = sTheTable
+            txtTableToEdit.Text = sTheTable
 
-            LoadDataListView(sThePerson)
+            LoadDataListView(sTheTable)
 
         End If
 
@@ -229,7 +227,6 @@ ErrorRoutine:
         Dim sFieldType As String = ""
         Dim sFieldLength As String = ""
         Dim sFieldNull As String = ""
-        Dim iID As Integer = 0
 
         On Error GoTo ErrorRoutine
 
@@ -314,7 +311,7 @@ ErrorRoutine:
 
         ' Declare local variables
         Dim NewItem As New ListViewItem
-        Dim sThePerson As String = ""
+        Dim sFieldName As String = ""
         Dim sFieldType As String = ""
         Dim sFieldLength As String = ""
         Dim sNotes As String = ""
@@ -355,7 +352,7 @@ ErrorRoutine:
                 Do While reader.Read()
 
                     ' Retrieve the field's information from the database
-                    sThePerson = Trim("" & reader("FieldName"))
+                    sFieldName = Trim("" & reader("FieldName"))
                     sFieldType = Trim("" & reader("FieldType"))
                     sFieldLength = Trim("" & reader("FieldLength"))
                     sRequired = Trim("" & reader("Required"))
@@ -363,7 +360,7 @@ ErrorRoutine:
                     sNotes = Trim("" & reader("Notes"))
 
                     ' Place data into a SubItems List so that it can be added to the ListView columns:
-                    sList(0) = sThePerson
+                    sList(0) = sFieldName
                     sList(1) = sFieldType
                     sList(2) = sFieldLength
                     sList(3) = sRequired
@@ -422,10 +419,10 @@ ErrorRoutine:
         ' Declare local variables
         Dim loPoint As Point
         Dim loItem As ListViewItem
-        Dim sThePerson As String = ""
-        Dim sFirstName As String = ""
-        Dim sLastName As String = ""
-        Dim sDOB As String = ""
+        Dim sTheField As String = ""
+        Dim sFieldName As String = ""
+        Dim sFieldType As String = ""
+        Dim sFieldLength As String = ""
 
         Cursor.Current = Cursors.WaitCursor
 
@@ -438,15 +435,15 @@ ErrorRoutine:
                                                     loPoint.Y)
 
         If Not IsNothing(loItem) Then
-            sThePerson = Trim("" & loItem.Text)
+            sTheField = Trim("" & loItem.Text)
         End If
 
         ' If a field was selected then read its first columns
-        If sThePerson <> "" Then
+        If sTheField <> "" Then
 
-            sFirstName = lstDataDictionary.SelectedItems(0).SubItems(0).Text
-            sLastName = lstDataDictionary.SelectedItems(0).SubItems(1).Text
-            sDOB = lstDataDictionary.SelectedItems(0).SubItems(2).Text
+            sFieldName = lstDataDictionary.SelectedItems(0).SubItems(0).Text
+            sFieldType = lstDataDictionary.SelectedItems(0).SubItems(1).Text
+            sFieldLength = lstDataDictionary.SelectedItems(0).SubItems(2).Text
 
         End If
 
@@ -466,8 +463,8 @@ ErrorRoutine:
 
         Dim iTheID As Integer = 0
         Dim datRecord As SqlCommand
-        Dim sThePhone As String = ("")
-        Dim sFmtPhone As String = ("")
+        Dim sThePhone As String = ""
+        Dim sFmtPhone As String = ""
 
         ' Get the phone numbers from the database
         sQueryString = "SELECT IDNumber, PhoneNumber "
@@ -533,8 +530,8 @@ ErrorRoutine:
 
         Dim iTheID As Integer = 0
         Dim datRecord As SqlCommand
-        Dim sTheZip As String = ("")
-        Dim sFmtZip As String = ("")
+        Dim sTheZip As String = ""
+        Dim sFmtZip As String = ""
 
         ' Get the zip codes from the database
         sQueryString = "SELECT IDNumber, Zip "
