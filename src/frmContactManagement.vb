@@ -437,15 +437,12 @@ ErrTrap:
         SeniorsListView.Scrollable = True
 
         Dim TempArray(2) As String 'Stores database results in temp array
-        Dim tempString As String 'Temp variable
-        Dim sStudentNameVar As String = ""
         Dim sIDNumberVar As String = "" 'string to be converted
         Dim sFullNameLocalVar As String = ""
-        Dim lviItems As ListViewItem
+        Dim lviItem As ListViewItem
         Dim iLen As Integer = 0
-        Dim iSelect As Integer = 0 ' Compare selected item to IDNumber returned from click.
 
-        lviItems = New ListViewItem
+        lviItem = New ListViewItem
         Cursor.Current = Cursors.WaitCursor
         On Error GoTo ErrTrap
 
@@ -483,8 +480,8 @@ ErrTrap:
                     sFullNameLocalVar = Trim$("" & TempDR("FullName"))
                     TempArray(0) = sFullNameLocalVar
                     TempArray(1) = sIDNumberVar
-                    lviItems = New ListViewItem(TempArray) 'Create list item
-                    SeniorsListView.Items.Add(lviItems) 'Add it
+                    lviItem = New ListViewItem(TempArray) 'Create list item
+                    SeniorsListView.Items.Add(lviItem) 'Add it
                 End While
             End If
             SeniorsListView.Refresh()
@@ -512,7 +509,6 @@ ErrTrap:
     ''' Builds an UPDATE that names only the columns whose control value differs from the snapshot.
     ''' </summary>
     Private Sub SaveChanges()
-        Dim bWasChanged As Boolean = False
         Dim bDeceasedLocalVar As Boolean = False
         Dim bDoNotContactLocalVar As Boolean = False
         Dim bReunionCommitteeLocalVar As Boolean = False

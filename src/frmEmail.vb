@@ -39,7 +39,7 @@ Public Class frmEmail
     End Sub
 
     Private Sub ClearForm()
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         ' The attachment is cleared only while the form loads, so a chosen file stays attached
         ' across gathers, moves and sends.
         If bFormLoad Then
@@ -68,7 +68,7 @@ Public Class frmEmail
         Me.Refresh()
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - ClearForm: " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -127,7 +127,7 @@ L0:
         sSelection = ""
         iReunionID = 0
         iListLength = 0
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Call ClearForm()
         Call cClassmates.Clear()
         ' An empty box gives '%' + '' + '%', which matches every non-null CurrentName.
@@ -194,7 +194,7 @@ L0:
             iTotalFields = 18
         End If
         sQueryString = sQueryString & "ORDER BY LastName, FirstName"
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
         cmdSelect = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
         ' Only the name filter's query contains @NameLike, so the parameter is added only in that
@@ -233,13 +233,13 @@ L0:
                     ' strings. The dictionary is emptied at the start of each gather, so positions
                     ' never collide.
                     Call cClassmates.Add(CStr(i), CStr(iIDNumber))
-                    iTotalRecords = CInt(i)
+                    iTotalRecords = i
                 Loop
             End If
         End Using
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - cmdMerge:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -251,7 +251,7 @@ L0:
         sParagraph3 = ""
         sClosing = ""
         Cursor.Current = Cursors.WaitCursor
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         sSubject = "Inquiry from Lakeview High Class of 72 Reunion Committee"
         Me.txtSubject.Text = sSubject
         sParagraph1 = "We realized at the reunion check-in that we do not have accurate contact information for most of our "
@@ -276,7 +276,7 @@ L0:
         Me.txtClosing.Text = sClosing
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - StandardVerbiage:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -288,7 +288,7 @@ L0:
     ByVal sEmailAddress As String, ByVal sFirstName As String, ByVal sCurrentLastName As String, _
     ByVal sCity As String, ByVal sZip As String, ByVal sCountry As String, _
         ByVal sPhoneNumber As String, ByVal sState As String, ByVal sAddressLine1 As String)
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
         Me.lblRecordCount.Text = CStr(iRecordCount)
         Me.lblIDNumber.Text = CStr(iIDNumber)
@@ -311,7 +311,7 @@ L0:
         Me.Refresh()
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - FillRecord:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -341,7 +341,7 @@ L0:
         iCurrentRecord = 0
         iSent = 0
         Cursor.Current = Cursors.WaitCursor
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         If iMenuOptions = 15 Or iMenuOptions = 30 Then
             ' SendAll continues from the displayed position, so records before it are not resent.
             iCurrentRecord = CInt(0 & Me.lblRecordCount.Text)
@@ -369,7 +369,7 @@ L0:
             Call ShowMessage("Input your Product Key (Under the 'About' Menu Item on the top header) to enable system email.", False)
         End If
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - cmdSendAll:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -399,7 +399,7 @@ L0:
         ' The displayed record count is the navigation cursor. An empty label counts as 0, so the
         ' next position is 1.
         i = CInt(0 & Me.lblRecordCount.Text) + 1
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
         ' Past the last gathered position, the current record stays on screen and Next is
         ' disabled.
@@ -443,7 +443,7 @@ L0:
         End Using
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - MoveNext:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -463,7 +463,7 @@ L0:
         sSubject = ""
         sMessage = ""
         sAttachmentPath = ""
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
         ' The recipient is the address shown on the form, not a value looked up again here.
         sTo = Trim("" & Me.lblEmailAddressee.Text)
@@ -504,24 +504,23 @@ L0:
         End If
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         ' A failure leaves the flag false, so the email is not counted as sent.
         bEmailSent = False
         Call ShowMessage(Me.Name & " - SendTheEmail:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
     Private Sub SeniorsListView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeniorsListView.Click
-        Dim MyHitTestInfo As System.Drawing.Point
+        Dim pointMouseloc As System.Drawing.Point
         Dim objNextItem As System.Windows.Forms.ListViewItem
         Dim sNextName As String = ""
-        Dim iNameLength As Integer = 0
         Dim sIDNumber As String = ""
         Dim iIDNumber As Integer = 0
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
-        MyHitTestInfo = SeniorsListView.PointToClient(Cursor.Position)
-        objNextItem = SeniorsListView.GetItemAt(MyHitTestInfo.X, _
-            MyHitTestInfo.Y)
+        pointMouseloc = SeniorsListView.PointToClient(Cursor.Position)
+        objNextItem = SeniorsListView.GetItemAt(pointMouseloc.X, _
+            pointMouseloc.Y)
         If Not IsNothing(objNextItem) Then sNextName = _
             Trim("" & objNextItem.Text)
         ' A click on empty space finds no item, leaves the name blank, and changes nothing.
@@ -535,7 +534,7 @@ L0:
         End If
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - SeniorsListView_Click:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -573,7 +572,7 @@ L0:
         sPhoneNumber = ""
         Cursor.Current = Cursors.WaitCursor
         Call ClearForm()
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         ' Select * must return FullName and Notes, because both are read by name below.
         sQueryString = "Select * from Seniors Where IDNumber = " & CStr(iIDNumber)
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
@@ -624,7 +623,7 @@ L0:
         End Using
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - FillRecord:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -637,18 +636,15 @@ L0:
         Me.SeniorsListView.Clear()
         Me.SeniorsListView.Columns.Clear()
         Me.SeniorsListView.Scrollable = True
-        Dim sTextToSearch As String = ""
-        Dim iListLength, itemCount As Integer
-        Dim sName, sNameInSchool, sListIDNumber As String
-        sName = ""
-        sNameInSchool = ""
+        Dim iListLength As Integer
+        Dim sFullName, sListIDNumber As String
+        sFullName = ""
         sListIDNumber = ""
         Dim objNextItem As New System.Windows.Forms.ListViewItem
         Dim aSeniorItems(2) As String
         iListLength = 0
-        itemCount = 0
         Cursor.Current = Cursors.WaitCursor
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         If bShowCurrentNames Then
             ' Current names are aliased as FullName so the reader loop can read the same column in
             ' both views.
@@ -670,17 +666,17 @@ L0:
         End If
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
         Dim cmdSelect As New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
-        Using srReunionGuests As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
-            If srReunionGuests.HasRows Then
-                Do While srReunionGuests.Read
+        Using srSeniors As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
+            If srSeniors.HasRows Then
+                Do While srSeniors.Read
                     ' Pads the ID to five digits and keeps the last five characters. For example,
                     ' 42 becomes "00042", and an ID longer than five digits keeps only its last
                     ' five.
-                    sListIDNumber = "00000" & Trim("" & srReunionGuests("IDNumber"))
+                    sListIDNumber = "00000" & Trim("" & srSeniors("IDNumber"))
                     iListLength = Len(sListIDNumber)
                     sListIDNumber = Mid(sListIDNumber, iListLength - 4, 5)
-                    sNameInSchool = Trim("" & srReunionGuests("FullName"))
-                    aSeniorItems(0) = sNameInSchool
+                    sFullName = Trim("" & srSeniors("FullName"))
+                    aSeniorItems(0) = sFullName
                     aSeniorItems(1) = sListIDNumber
                     objNextItem = New ListViewItem(aSeniorItems)
                     Me.SeniorsListView.Items.Add(objNextItem)
@@ -692,7 +688,7 @@ L0:
         End Using
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - LoadListView:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
 
@@ -700,19 +696,15 @@ L0:
     ''' Loads reunions by date into the combo in the layout that GatherData parses.
     ''' </summary>
     Sub FillComboBox()
-        Dim sReunionName, sReunionDate As String
-        sReunionName = ""
+        Dim sReunionDate As String
         sReunionDate = ""
         Dim cmdSelect As SqlClient.SqlCommand
         Dim sDescription As String
         sDescription = ""
-        Dim iListLength, itemCount As Integer
-        Dim objNextItem As New ListViewItem
-        Dim aReunionItems(3) As String
+        Dim iListLength As Integer
         Dim sListReunionID As String = ""
         iListLength = 0
-        itemCount = 0
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         ' The blank first entry lets the combo start with no reunion selected.
         Me.cmbReunions.Items.Add("")
         sQueryString = "Select ReunionID, Description, ReunionDate "
@@ -748,7 +740,7 @@ L0:
         Me.cmbReunions.Enabled = False
         Cursor.Current = Cursors.Default
         Exit Sub
-L0:
+ErrorHandler:
         Call ShowMessage(Me.Name & " - FillComboBox:  " & CStr(Err.Number) & " " & Err.Description, True)
     End Sub
     Private Sub RadioButton6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton6.CheckedChanged
