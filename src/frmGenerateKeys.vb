@@ -173,7 +173,7 @@ Public Class frmGenerateKeys
 
     Private Sub cmdPhone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPhone.Click
         Dim lIDNumber As Integer = 0
-        Dim cmdCategory As System.Data.SqlClient.SqlCommand
+        Dim cmdSelect As System.Data.SqlClient.SqlCommand
         Dim sNewNumber As String
         Dim sPhoneNumber As String = ""
 
@@ -188,13 +188,13 @@ Public Class frmGenerateKeys
             gconDatabaseCNX.Open()
         End If
 
-        cmdCategory = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
+        cmdSelect = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
 
-        Using ResultsReader3 As SqlClient.SqlDataReader = cmdCategory.ExecuteReader()
-            If ResultsReader3.HasRows = True Then
-                Do While ResultsReader3.Read()
-                    lIDNumber = 0 & ResultsReader3.Item("IDNumber")
-                    sPhoneNumber = Trim("" & ResultsReader3.Item("PhoneNumber"))
+        Using srSeniors As SqlClient.SqlDataReader = cmdSelect.ExecuteReader()
+            If srSeniors.HasRows = True Then
+                Do While srSeniors.Read()
+                    lIDNumber = 0 & srSeniors.Item("IDNumber")
+                    sPhoneNumber = Trim("" & srSeniors.Item("PhoneNumber"))
                     ' Spaces are removed before the numeric check, so "555 123 4567" becomes
                     ' "5551234567". A value that already has brackets or a hyphen is not numeric
                     ' and is left as it is.
@@ -231,7 +231,7 @@ Public Class frmGenerateKeys
 
     Private Sub cmdZip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZip.Click
         Dim lIDNumber As Integer = 0
-        Dim cmdCategory As System.Data.SqlClient.SqlCommand
+        Dim cmdSelect As System.Data.SqlClient.SqlCommand
         Dim sNewZipCode As String
         Dim sZipCode As String = ""
 
@@ -246,13 +246,13 @@ Public Class frmGenerateKeys
             gconDatabaseCNX.Open()
         End If
 
-        cmdCategory = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
+        cmdSelect = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
 
-        Using ResultsReader3 As SqlClient.SqlDataReader = cmdCategory.ExecuteReader()
-            If ResultsReader3.HasRows = True Then
-                Do While ResultsReader3.Read()
-                    lIDNumber = 0 & ResultsReader3.Item("IDNumber")
-                    sZipCode = Trim("" & ResultsReader3.Item("Zip"))
+        Using srSeniors As SqlClient.SqlDataReader = cmdSelect.ExecuteReader()
+            If srSeniors.HasRows = True Then
+                Do While srSeniors.Read()
+                    lIDNumber = 0 & srSeniors.Item("IDNumber")
+                    sZipCode = Trim("" & srSeniors.Item("Zip"))
                     ' Spaces are removed first, so "12345 6789" is read as nine digits.
                     sZipCode = Replace(sZipCode, " ", "")
 

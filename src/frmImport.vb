@@ -98,7 +98,6 @@ PROC_ERR:
     Public Sub LoadLabels(ByVal sSpreadsheetToImport As String)
         Dim iRow As Integer = 0
         Dim iColumn As Integer = 0
-        Dim sCellValue As String = ""
 
         Dim oXL As Object = CreateObject("Excel.Application")
         Dim oWB As Object = oXL.Workbooks.Open(sSpreadsheetToImport)
@@ -183,7 +182,7 @@ PROC_ERR:
         Dim iRow As Integer = 0
         Dim iColumn As Integer = 0
         Dim iRows As Integer = 0
-        Dim iCommitteeMember As Integer = 0
+        Dim iDeceased As Integer = 0
         Dim sFirstName As String = ""
         Dim sLastName As String = ""
         Dim sFullName As String = ""
@@ -194,7 +193,7 @@ PROC_ERR:
         Dim sCountry As String = ""
         Dim sPhoneNumber As String = ""
         Dim sEmailAddress As String = ""
-        Dim bSameName As Boolean = False
+        Dim bNameChanged As Boolean = False
 
         Dim sCurrentLastName As String = ""
         Dim sCurrentFullName As String = ""
@@ -212,7 +211,6 @@ PROC_ERR:
         oSheet = oWB.Sheets("Sheet1")           'This is the name of the individual worksheet in your workbook 
         iRow = 2
         Do
-            iRows += 1
             iColumn = 1
             sLastName = Trim("" & oSheet.Cells(iRow, iColumn).value)
             iColumn = 2
@@ -227,12 +225,12 @@ PROC_ERR:
 
             If sCurrentLastName = "" Then
                 sCurrentLastName = sLastName
-                bSameName = False
+                bNameChanged = False
             Else
                 If sCurrentLastName = sLastName Then
-                    bSameName = False
+                    bNameChanged = False
                 Else
-                    bSameName = True
+                    bNameChanged = True
                 End If
             End If
 
@@ -243,9 +241,9 @@ PROC_ERR:
             iColumn = 6
             sDeceased = Trim("" & oSheet.Cells(iRow, iColumn).value)
             If sDeceased = "True" Or sDeceased = "Yes" Or sDeceased = "1" Then
-                iCommitteeMember = 1
+                iDeceased = 1
             Else
-                iCommitteeMember = 0
+                iDeceased = 0
             End If
             iColumn = 7
             sAddressLine1 = Trim("" & oSheet.Cells(iRow, iColumn).value)
@@ -286,9 +284,9 @@ PROC_ERR:
             sNotes = Replace(sNotes, "'", "''")
 
             sFullName = sFirstName & " " & sLastName
-            If bSameName = True Then
+            If bNameChanged = True Then
                 sCurrentFullName = sFullName & " " & sCurrentLastName
-                bSameName = False
+                bNameChanged = False
             Else
                 sCurrentFullName = sFullName
             End If
@@ -299,7 +297,7 @@ PROC_ERR:
             sQueryString += "Values ('" & sLastName & "', '" & sFirstName & "', '" & sFullName & "', "
             sQueryString += "'" & sCurrentLastName & "', '" & sCurrentFullName & "', '" & sAddressLine1 & "', "
             sQueryString += "'" & sCity & "', '" & sState & "', '" & sZip & "', '" & sCountry & "', '" & sEmailAddress & "', "
-            sQueryString += "'" & sPhoneNumber & "', '" & sNotes & "', 0, 0, 0, 0, 0, " & iCommitteeMember & ")"
+            sQueryString += "'" & sPhoneNumber & "', '" & sNotes & "', 0, 0, 0, 0, 0, " & iDeceased & ")"
 
             Call InsertIntoTable(sQueryString)
             Me.Refresh()
@@ -346,7 +344,7 @@ PROC_ERR:
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
-        Dim bData As Boolean = False
+        Dim bDataDeleted As Boolean = False
 
         If chkClassmate.Checked = True Then
             sQueryString = "Truncate Table Seniors"
@@ -355,7 +353,7 @@ PROC_ERR:
             Call ProcessSQLString(sQueryString)
             sQueryString = "Truncate Table ReunionActivityAttendees"
             Call ProcessSQLString(sQueryString)
-            bData = True
+            bDataDeleted = True
         End If
         If chkReunion.Checked = True Then
             sQueryString = "Truncate Table Reunions"
@@ -366,9 +364,9 @@ PROC_ERR:
             Call ProcessSQLString(sQueryString)
             sQueryString = "Truncate Table ReunionActivityAttendees"
             Call ProcessSQLString(sQueryString)
-            bData = True
+            bDataDeleted = True
         End If
-        If bData = True Then
+        If bDataDeleted = True Then
             ShowMessage("Your test data has been deleted.", False)
         End If
 

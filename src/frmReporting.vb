@@ -72,24 +72,12 @@ Public Class frmReporting
         Dim sPath As String = ""
         Dim lRowCount As Integer = 0
         Dim lColCount As Integer = 0
-        Dim i As Integer = 0
-        Dim sColHeader(15) As String
-        Dim iArraySize As Integer = 0
 
-        Dim sReunionDescription As String = ""
-
-        Dim result As MsgBoxResult
-        Dim response As Microsoft.VisualBasic.MsgBoxResult
-        Dim sMsg As String = ""
-
-        Dim rCols As Object
-        Dim wBook As Object
-        Dim wRange As Microsoft.Office.Interop.Excel.Range
         Dim optionalValue As Object = Reflection.Missing.Value
         Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
         Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
         Dim xlrange As Microsoft.Office.Interop.Excel.Range
-        Dim cmdTemp As New SqlClient.SqlCommand
+        Dim cmdTemp As SqlClient.SqlCommand
         Dim xlApp As Microsoft.Office.Interop.Excel.Application
 
         ' Any runtime error jumps to ErrorHandler. Error 1004 is reported as a request to close
@@ -115,9 +103,8 @@ Public Class frmReporting
             Exit Sub
         End If
 
-        ' State 0 is ConnectionState.Closed. The shared connection is opened on demand here and
-        ' left open afterwards.
-        If gconDatabaseCNX.State = 0 Then
+        ' The shared connection is opened on demand here and left open afterwards.
+        If gconDatabaseCNX.State = ConnectionState.Closed Then
             gconDatabaseCNX.Open()
         End If
 
@@ -372,10 +359,9 @@ Public Class frmReporting
     Private Sub cmdDestFolder_Click(sender As Object, e As EventArgs) Handles cmdDestFolder.Click
         ' this will allow the user to set the folder where the file will live.
 
-        Dim ofContainer As New FolderBrowserDialog
-        Dim sResult As String = ""
+        Dim dlgFolder As New FolderBrowserDialog
+        Dim sPath As String = ""
 
-        Dim rootFolder As Environment.SpecialFolder
         Dim cmd As SqlClient.SqlCommand
 
         ' The path is cleared first, so cancelling the dialog leaves it empty and the next export
@@ -383,32 +369,30 @@ Public Class frmReporting
         txtPath.Text = ""
 
         ' set up the properties
-        ofContainer.ShowNewFolderButton = True
+        dlgFolder.ShowNewFolderButton = True
 
 
-        If ofContainer.ShowDialog = Windows.Forms.DialogResult.OK Then
-            sReportLocation = ofContainer.SelectedPath
+        If dlgFolder.ShowDialog = Windows.Forms.DialogResult.OK Then
+            sReportLocation = dlgFolder.SelectedPath
             ' The chosen folder is combined with a default file name that the user is told to
             ' rename.
             txtPath.Text = sReportLocation & "\" & "ClassmateReport.xlsx"
 
-            sResult = Trim("" & txtPath.Text)
+            sPath = Trim("" & txtPath.Text)
 
             ' and update the database
             sQueryString = "UPDATE SystemConfiguration SET "
             sQueryString += "DefaultSpreadsheetLocation = @DefaultSpreadsheetLocation "
             sQueryString += "WHERE RecordID = 1"
 
-            If gconDatabaseCNX4.State = 0 Then
+            If gconDatabaseCNX4.State = ConnectionState.Closed Then
                 gconDatabaseCNX4.Open()
             End If
 
             cmd = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX4)
-            cmd.Parameters.AddWithValue("@DefaultSpreadsheetLocation", sResult)
+            cmd.Parameters.AddWithValue("@DefaultSpreadsheetLocation", sPath)
 
             cmd.ExecuteNonQuery()
-
-            rootFolder = ofContainer.RootFolder
 
             ShowMessage("Please replace 'ClassmateReport.xlsx' with any file name you wish.", False)
         End If
@@ -419,32 +403,14 @@ Public Class frmReporting
     ''' once, on load.
     ''' </summary>
     Public Sub FillComboBox()
-        Dim sKeyString As String = ""
-        Dim sComboData As String = ""
-        Dim sData(3) As String
         Dim i As Integer = 0
-        Dim j As Integer = 0
-        Dim sSearchType As String = ""
-        Dim sSearchString As String = ""
         Dim cmdTemp As SqlClient.SqlCommand
         Dim sReunionDescription As String = ""
         Dim sDateFormatted As String = ""
-        Dim sReunionTime As String = ""
-        Dim sReunionPartOfYear As String = ""
-        Dim sLookForDateFormat As String = ""
-
-        Dim sReunionDate As String = ""
 
         Dim sReunionID As String = ""
-        Dim sReunionDateValue As String = ""
-
-        Dim sSearchDateFormat As String = ""
-
-        Dim sReunionDayOfWeek As String = ""
 
         On Error GoTo ErrorHandler
-
-        Dim liViewItemacctID As New ListViewItem
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -456,7 +422,7 @@ Public Class frmReporting
         sQueryString += "Order by ReunionDate"
 
 
-        If gconDatabaseCNX.State = 0 Then
+        If gconDatabaseCNX.State = ConnectionState.Closed Then
             gconDatabaseCNX.Open()
 
         End If
@@ -602,7 +568,6 @@ ErrorHandler:
 
         Dim sString As String = ""
         Dim i As Integer = 0
-        Dim j As Integer = 0
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
         sString = Trim("" & cmbReunions.Text)

@@ -74,8 +74,6 @@ Partial Public Class frmReportingAttendees
 
         Dim iRow As Integer = 0
         Dim iCell As Integer = 0
-        Dim sGridData(15) As String
-        Dim iRowNumber As Integer = 0
         Dim missValue As Object = System.Reflection.Missing.Value
         Dim sAmount As String = ""
 
@@ -102,7 +100,7 @@ Partial Public Class frmReportingAttendees
         Dim xlApp As Microsoft.Office.Interop.Excel.Application
         Dim xlWorkBook As Microsoft.Office.Interop.Excel.Workbook
         Dim xlWorkSheet As Microsoft.Office.Interop.Excel.Worksheet
-        Dim rCrntRnge As Microsoft.Office.Interop.Excel.Range
+        Dim xlRange As Microsoft.Office.Interop.Excel.Range
         Using dr As SqlDataReader = cmd.ExecuteReader()
             ' Excel is only started when the query returns rows.
             If dr.HasRows = True Then
@@ -206,10 +204,10 @@ Partial Public Class frmReportingAttendees
                 Loop
 
                 ' J through L are columns 10 to 12: amount due, amount paid and balance due.
-                rCrntRnge = xlWorkSheet.Range("J1", "L1")
-                rCrntRnge.EntireColumn.NumberFormat = "$0.00"
-                rCrntRnge = xlWorkSheet.Range("A1", "Q1")
-                rCrntRnge.EntireColumn.AutoFit()
+                xlRange = xlWorkSheet.Range("J1", "L1")
+                xlRange.EntireColumn.NumberFormat = "$0.00"
+                xlRange = xlWorkSheet.Range("A1", "Q1")
+                xlRange.EntireColumn.AutoFit()
 
                 ' sPath is the full file name taken from the text box, not just a folder.
                 xlWorkSheet.SaveAs(sPath)
@@ -309,17 +307,16 @@ ErrorRoutine:
     End Sub
 
     Private Sub cmdDestFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDestFolder.Click
-        Dim p As New FolderBrowserDialog
+        Dim dlgFolder As New FolderBrowserDialog
         Dim sPath As String = ""
 
         ' Cleared first so that cancelling the dialog leaves an empty path, and CreateSpreadsheet
         ' then exits without running the query.
         txtPath.Text = ""
-        Dim myDocumentsPath As Environment.SpecialFolder
-        p.ShowNewFolderButton = True
-        If p.ShowDialog() = DialogResult.OK Then
+        dlgFolder.ShowNewFolderButton = True
+        If dlgFolder.ShowDialog() = DialogResult.OK Then
 
-            sReportLocation = p.SelectedPath
+            sReportLocation = dlgFolder.SelectedPath
             ' The stored setting is the full path including the default file name, written to
             ' configuration record 1.
             txtPath.Text = sReportLocation & "\ReunionAttendeeReport.xlsx"
@@ -334,7 +331,6 @@ ErrorRoutine:
             cmd.Parameters.AddWithValue("@Location", sPath)
             cmd.ExecuteNonQuery()
 
-            myDocumentsPath = p.RootFolder
             ShowMessage("Please replace 'ReunionAttendeeReport.xlsx' with any file name you wish.", False)
 
         End If
@@ -359,15 +355,11 @@ ErrorRoutine:
 
     Public Sub FillComboBox()
 
-        Dim lstView1 As New ListViewItem
         Dim cmd As SqlCommand
         Dim sDescription As String = ""
-        Dim sDate As String = ""
         Dim sDatePart As String = ""
         Dim sReunionID As String = ""
-        Dim sCell(3) As String
-        Dim iRow As Integer = 0
-        Dim iCell As Integer = 0
+        Dim iLen As Integer = 0
 
         On Error GoTo ErrorRoutine
 
@@ -391,8 +383,8 @@ ErrorRoutine:
                     ' position 3 gives "00042". An ID with more than five digits keeps only its
                     ' last five.
                     sReunionID = "00000" & Trim("" & dr("ReunionID"))
-                    iRow = Len(sReunionID)
-                    sReunionID = Mid(sReunionID, iRow - 4, 5)
+                    iLen = Len(sReunionID)
+                    sReunionID = Mid(sReunionID, iLen - 4, 5)
                     sDescription = Trim("" & dr("Description"))
 
                     If IsDate(dr("ReunionDate")) = True Then
