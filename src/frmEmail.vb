@@ -69,7 +69,7 @@ Public Class frmEmail
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - ClearForm: " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - ClearForm: " & Err.Number & " " & Err.Description, True)
     End Sub
 
     Private Sub RadioButton5_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton5.CheckedChanged
@@ -240,7 +240,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - cmdMerge:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - cmdMerge:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     Private Sub StandardVerbiage()
@@ -277,7 +277,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - StandardVerbiage:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - StandardVerbiage:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -290,8 +290,8 @@ ErrorHandler:
         ByVal sPhoneNumber As String, ByVal sState As String, ByVal sAddressLine1 As String)
         On Error GoTo ErrorHandler
         Cursor.Current = Cursors.WaitCursor
-        Me.lblRecordCount.Text = CStr(iRecordCount)
-        Me.lblIDNumber.Text = CStr(iIDNumber)
+        Me.lblRecordCount.Text = iRecordCount
+        Me.lblIDNumber.Text = iIDNumber
         Me.lblEmailAddressee.Text = sEmailAddress
         ' Produces "Dear <first name>,", which becomes the first line of the message.
         Me.lblSalutation.Text = "Dear " & sFirstName & ","
@@ -312,7 +312,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - FillRecord:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - FillRecord:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     Private Sub cmdSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSend.Click
@@ -352,7 +352,7 @@ ErrorHandler:
                 Call SendTheEmail()
                 If bEmailSent Then
                     iSent = iSent + 1
-                    Me.lblSuccessfulCount.Text = CStr(iSent) & " Emails Successfully Sent"
+                    Me.lblSuccessfulCount.Text = iSent & " Emails Successfully Sent"
                     Me.lblSuccessfulCount.Refresh()
                 End If
                 bEmailSent = False
@@ -364,13 +364,13 @@ ErrorHandler:
             ' The counter label is cleared before the summary message so the total is shown only
             ' once.
             Me.lblSuccessfulCount.Text = ""
-            Call ShowMessage(CStr(iSent) & " Emails Successfully Sent", False)
+            Call ShowMessage(iSent & " Emails Successfully Sent", False)
         Else
             Call ShowMessage("Input your Product Key (Under the 'About' Menu Item on the top header) to enable system email.", False)
         End If
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - cmdSendAll:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - cmdSendAll:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -419,7 +419,7 @@ ErrorHandler:
         sQueryString = sQueryString & "EmailVerified, PhoneNumber, PhoneVerified "
         sQueryString = sQueryString & "From Seniors "
         ' iIDNumber is an Integer, so only digits reach the SQL text.
-        sQueryString = sQueryString & "Where IDNumber = " & CStr(iIDNumber)
+        sQueryString = sQueryString & "Where IDNumber = " & iIDNumber
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
         cmdSelect = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
         Using srContactInfo As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
@@ -444,7 +444,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - MoveNext:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - MoveNext:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -507,7 +507,7 @@ ErrorHandler:
 ErrorHandler:
         ' A failure leaves the flag false, so the email is not counted as sent.
         bEmailSent = False
-        Call ShowMessage(Me.Name & " - SendTheEmail:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - SendTheEmail:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     Private Sub SeniorsListView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SeniorsListView.Click
@@ -535,7 +535,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - SeniorsListView_Click:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - SeniorsListView_Click:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -574,7 +574,7 @@ ErrorHandler:
         Call ClearForm()
         On Error GoTo ErrorHandler
         ' Select * must return FullName and Notes, because both are read by name below.
-        sQueryString = "Select * from Seniors Where IDNumber = " & CStr(iIDNumber)
+        sQueryString = "Select * from Seniors Where IDNumber = " & iIDNumber
         If gconDatabaseCNX.State = ConnectionState.Closed Then gconDatabaseCNX.Open()
         cmdSelect = New SqlClient.SqlCommand(sQueryString, gconDatabaseCNX)
         Using srClassmate As SqlClient.SqlDataReader = cmdSelect.ExecuteReader
@@ -599,11 +599,11 @@ ErrorHandler:
                     bEmailVerified = Not IsDBNull(srClassmate("EmailVerified")) AndAlso srClassmate("EmailVerified")
                     bPhoneVerified = srClassmate("PhoneVerified")
                     sNotes = Trim("" & srClassmate("Notes"))
-                    Me.lblIDNumber.Text = CStr(iIDNumber)
+                    Me.lblIDNumber.Text = iIDNumber
                     ' Blanking the count detaches the form from the gathered list. MoveNext would
                     ' restart at position 1, which is why Next is disabled below.
                     Me.lblRecordCount.Text = ""
-                    Me.lblIDNumber.Text = CStr(iIDNumber)
+                    Me.lblIDNumber.Text = iIDNumber
                     Me.lblEmailAddressee.Text = sEmailAddress
                     Me.lblSalutation.Text = "Dear " & sFirstName & ","
                     Me.lblCity.Text = sCity
@@ -624,7 +624,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - FillRecord:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - FillRecord:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -689,7 +689,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - LoadListView:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - LoadListView:  " & Err.Number & " " & Err.Description, True)
     End Sub
 
     ''' <summary>
@@ -741,7 +741,7 @@ ErrorHandler:
         Cursor.Current = Cursors.Default
         Exit Sub
 ErrorHandler:
-        Call ShowMessage(Me.Name & " - FillComboBox:  " & CStr(Err.Number) & " " & Err.Description, True)
+        Call ShowMessage(Me.Name & " - FillComboBox:  " & Err.Number & " " & Err.Description, True)
     End Sub
     Private Sub RadioButton6_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RadioButton6.CheckedChanged
         If Me.RadioButton6.Checked = True Then
